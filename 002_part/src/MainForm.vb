@@ -1,0 +1,33 @@
+Public NotInheritable Class MainForm
+#Region "Declarations"
+
+    Public Shared Current As AppState
+
+#End Region
+
+#Region "Constructor"
+
+    Sub New()
+        InitializeComponent()
+        ' Runs after InitializeComponent so its title and icon replace the designer's values.
+        ApplyFormSettings()
+    End Sub
+
+#End Region
+
+#Region "Event Handlers"
+
+    Private Sub ApplyFormSettings()
+        With Me
+            .Text = TextLookup.mj(&H76B1700B)
+        End With
+        Icon = IconSource.im()
+    End Sub
+
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs)
+
+    End Sub
+
+#End Region
+
+End Class

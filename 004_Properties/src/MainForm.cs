@@ -1,0 +1,243 @@
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+using Microsoft.Win32;
+using System.Diagnostics;
+using GDRSolutions.Controls;
+
+
+public sealed partial class MainForm : System.Windows.Forms.Form
+{
+    public MainForm()
+    {
+        InitializeComponent();
+        SetupForm();
+    }
+
+    private void SetupForm()
+    {
+        SetupToolBox();
+
+        AddMenuImages();
+
+        Text = LimitValues.dk();
+        
+        Icon = ImageResources.db();
+        
+        panel.Controls.Add(new WelcomePanel());
+        panel.Controls[0].Dock = DockStyle.Fill;
+    }
+
+    private void Main_Load(object sender, EventArgs e)
+    {
+        DialogChoice choice = DialogChoice.None;
+
+        if(LicenseCheck.dq() == false)
+        {
+            ExitConfirmDialog dlg = new ExitConfirmDialog();
+            dlg.ShowDialog(this);
+            choice = dlg.cf;
+        }
+
+        if(choice == DialogChoice.Exit)
+        {
+         Application.Exit();   
+        }
+
+    }
+
+
+    private bool testver(int vr, int rt)
+    {
+        if (vr > LimitValues.fh())
+            return true;
+
+        if (vr == LimitValues.fh())
+            if (rt > LimitValues.fj())
+                return true;
+
+        return false;
+    }   
+   
+    private void AddMenuImages()
+    {
+        exitToolStripMenuItem.Image = ImageResources.dc().ToBitmap();
+        cleanUpLiteStripMenuItem.Image = ImageResources.dh().ToBitmap();
+        defragToolStripMenuItem.Image = ImageResources.df().ToBitmap();
+        homepageToolStripMenuItem.Image = ImageResources.dg().ToBitmap();
+        downloadpageToolStripMenuItem.Image = ImageResources.de().ToBitmap();
+        aboutToolStripMenuItem.Image = ImageResources.ff().ToBitmap();
+    }
+
+    #region ToolbarStuff
+
+    private void SetupToolBox()
+    {
+        ImageList il = new ImageList();
+        il.Images.Add(ImageResources.cw().ToBitmap());
+        il.Images.Add(ImageResources.cx().ToBitmap());
+        il.Images.Add(ImageResources.cu().ToBitmap());
+        il.Images.Add(ImageResources.ct().ToBitmap());
+        il.Images.Add(ImageResources.cv().ToBitmap());
+        il.Images.Add(ImageResources.da().ToBitmap());
+        il.Images.Add(ImageResources.cy().ToBitmap());
+        il.Images.Add(ImageResources.cz().ToBitmap());
+        il.Images.Add(ImageResources.cs().ToBitmap());
+
+
+        toolbx.ImageList = il;
+
+        // Setup first group
+        ToolboxGroup tg1 = new ToolboxGroup("System Optimization");
+        tg1.Items.Add(new ToolboxItem("System Tools", 0, null));
+        tg1.Items.Add(new ToolboxItem("Boosts", 2, null));
+        tg1.Items.Add(new ToolboxItem("Tuneups", 3, null));
+        tg1.Items.Add(new ToolboxItem("Tricks", 8, null));
+        tg1.Items.Add(new ToolboxItem("Services", 5, null));
+        tg1.Items.Add(new ToolboxItem("Monitoring", 1, null));
+        tg1.Expanded = true;
+        toolbx.Groups.Add(tg1.Caption, tg1);
+
+        // Setup second group
+        ToolboxGroup tg2 = new ToolboxGroup("Information");
+        tg2.Items.Add(new ToolboxItem("Global Info", 6, null));
+        tg2.Items.Add(new ToolboxItem("User Info", 7, null));
+        tg2.Expanded = true;
+        toolbx.Groups.Add(tg2.Caption, tg2);
+
+        
+
+        // Setup third group
+        ToolboxGroup tg3 = new ToolboxGroup("Tools");
+        tg3.Items.Add(new ToolboxItem("Uninstaller", 4, null));
+        tg3.Expanded = true;
+        toolbx.Groups.Add(tg3.Caption, tg3);
+    }
+    #endregion
+
+    #region ToolboxClick
+
+    private void toolbx_MouseClick(object sender, MouseEventArgs e)
+    {
+        // Get the selected item
+        ToolboxItem ti = toolbx.SelectedItem;
+
+        if (ti != null)
+        {
+            switch (ti.Caption)
+            {
+                case "System Tools":
+                    OpenControlP(Application.StartupPath + @"\sys");
+                    break;
+                case "Monitoring":
+                    OpenControlP(Application.StartupPath + @"\Mon");
+                    break;
+                case "Boosts":
+                    OpenControlP(Application.StartupPath + @"\speed");
+                    break;
+                case "Tuneups":
+                    OpenControlP(Application.StartupPath + @"\tune");
+                    break;
+                case "Services":
+                    OpenControlP(Application.StartupPath + @"\services");
+                    break;
+                case "Tricks":
+                    OpenControlP(Application.StartupPath + @"\handys");
+                    break;
+                case "Global Info":
+                    OpenControlP(Application.StartupPath + @"\global");
+                    break;
+                case "User Info":
+                    OpenControlP(Application.StartupPath + @"\user");
+                    break;
+                case "Uninstaller":
+                    OpenControlP(Application.StartupPath + @"\UNINSTALLER_PAGE");
+                    break;
+                
+            }
+        }
+    }
+    #endregion
+
+    #region Methods
+
+    private void OpenControlP(string page)
+    {
+        try
+        {
+            ProcessStartInfo psi = new ProcessStartInfo(page, string.Empty);
+            psi.CreateNoWindow = false;
+            psi.ErrorDialog = false;
+            psi.LoadUserProfile = true;
+            Process.Start(psi);                 
+        }
+        catch (Exception ex)
+        {
+            MessageBox.Show(this,"Error running this page: " + ex.Message, "Vista TuneUp Suite", MessageBoxButtons.OK, MessageBoxIcon.Warning);
+
+        }
+
+    }
+    #endregion
+     
+    #region Program shortcuts
+    private void CloseProgram(object sender, EventArgs e)
+    {
+        Close();
+    }
+
+    #endregion
+
+    #region Main Tabs Menu
+
+    private void aboutVTUS(object sender, EventArgs e)
+    {
+        AboutDialog f = new AboutDialog();
+        DialogResult dr = f.ShowDialog(this);
+
+
+
+    }
+
+    private void OpenOptions(object sender, EventArgs e)
+    {
+        OptionsDialog od = new OptionsDialog();
+        DialogResult dr = od.ShowDialog(this);
+    }
+   #endregion
+
+
+    #region General Stuff
+
+    private void OpenDownload(object sender, EventArgs e)
+    {
+        string thepage = Program.ForumUrl;
+        try
+        {
+            Process.Start(thepage);
+        }
+        catch
+        {
+            MessageBox.Show(this,"Cannot open page " + thepage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning);
+        }
+    }
+
+
+    private void OpenHome(object sender, EventArgs e)
+    {
+        string thepage = Program.HelpUrl;
+        try
+        {
+            Process.Start(thepage);
+        }
+        catch
+        {
+            MessageBox.Show(this,"Cannot open page " + thepage, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning);
+        }
+    }
+
+
+  
+    #endregion
+}
