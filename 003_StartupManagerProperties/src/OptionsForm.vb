@@ -125,6 +125,19 @@ Partial Public NotInheritable Class OptionsForm
   Public NotInheritable Class RegistryStore
     Public Sub New()
     End Sub
+
+    ''' <summary>
+    ''' Reads an option under HKEY_CURRENT_USER\key; a value never written reads False.
+    ''' </summary>
+    Public Shared Function iw(ByVal key As String, ByVal name As String) As Boolean
+      Dim optionsKey As RegistryKey = OptionsForm._Registry_HKEY_CURRENT_USER.OpenSubKey(key)
+      If optionsKey Is Nothing Then Return False
+      Return CBool(optionsKey.GetValue(name, False))
+    End Function
+
+    Public Shared Sub iw(ByVal key As String, ByVal name As String, ByVal value As Boolean)
+      OptionsForm._Registry_HKEY_CURRENT_USER.CreateSubKey(key).SetValue(name, value)
+    End Sub
   End Class
 #End Region
 
