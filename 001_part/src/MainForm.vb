@@ -15,8 +15,8 @@ Public NotInheritable Class MainForm
 	End Sub
 
 	Private Sub EseguiOperazioniPostInit()
-		Me.Text = AppInfo.hz()
-		Icon = IconProvider.ce()
+		Me.Text = AssemblyInfo.ProductName()
+		Icon = IconProvider.hv()
 		listLoader = New ServiceListLoader()
 	End Sub
 #End Region
@@ -557,7 +557,7 @@ Public NotInheritable Class MainForm
 			End If
 			Dim rtrndStrng As String = ServiceManager.bv(ServiceManager.bu, CStr(section2SlcVw.SelectedItems(0).Tag), ServiceAction.Delete, StartType.Boot)
 			If rtrndStrng = "ok" Then
-				ListRemover.ip(section2SlcVw)
+				ListHelper.RemoveSelectedEntries(section2SlcVw)
 			Else
 				MessageBox.Show(rtrndStrng & " have been removed.", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Information)
 			End If
@@ -632,7 +632,7 @@ Public NotInheritable Class MainForm
 					desciptionSectorLbl.Text = section2SlcVw.SelectedItems(0).SubItems(8).Text
 					SetToolsEnabled(False)
 				End If
-				serviceSlcPctrbxl.Image = IconExtractor.hr(section2SlcVw.SelectedItems(0).SubItems(7).Text, IconExtractor.ExtractMode.Service, String.Empty).ToBitmap()
+				serviceSlcPctrbxl.Image = ImageLoader.gq(section2SlcVw.SelectedItems(0).SubItems(7).Text, ImageSourceKind.Service, String.Empty).ToBitmap()
 				servicesSelectedItem()
 			Catch errExc As Exception
 

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class MainForm
+Partial Class ProgressForm
     Inherits System.Windows.Forms.Form
 
 #Region "Form Declarations"

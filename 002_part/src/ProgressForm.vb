@@ -1,4 +1,4 @@
-Public NotInheritable Class MainForm
+Public NotInheritable Class ProgressForm
 #Region "Declarations"
 
     Public Shared Current As AppState
@@ -21,7 +21,7 @@ Public NotInheritable Class MainForm
         With Me
             .Text = TextLookup.mj(&H76B1700B)
         End With
-        Icon = IconSource.im()
+        Icon = IconProvider.hv()
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs)

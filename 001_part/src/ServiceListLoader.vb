@@ -1,0 +1,60 @@
+Imports Microsoft.Win32
+
+''' <summary>
+''' Fills the main list for ServiceManager.bu. Row layout: Tag the name that ServiceManager.bv acts
+''' on; 1 status; 2 start type as the start-type buttons write it; 3 path and file name; 4 status
+''' as loaded; 5 start type; 6 log-in account; 7 the executable's full path; 8 description.
+''' </summary>
+Public NotInheritable Class ServiceListLoader
+
+	Public Sub iv(ByVal list As ListView, ByVal images As ImageList)
+		list.Items.Clear()
+		images.Images.Clear()
+		list.SmallImageList = images
+		If ServiceManager.bu = "All Services" Then
+			Dim services As RegistryKey = Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Services")
+			For Each name As String In services.GetSubKeyNames()
+				Dim service As RegistryKey = services.OpenSubKey(name)
+				Dim imagePath As String = CStr(service.GetValue("ImagePath"))
+				If imagePath Is Nothing Then Continue For
+				Dim start As StartType = CType(CInt(service.GetValue("Start", StartType.Manual)), StartType)
+				' The first listing of a service saves its start type.
+				If ServiceManager.bv(name) = StartType.Boot Then IniFile.WriteValue(ServiceManager.IniPath, "StartTypes", name, CStr(CInt(start)))
+				Dim status As String = If(ServiceManager.Sc("query " & name).Contains("RUNNING"), "Running", "Stopped")
+				Dim fullPath As String = PathResolver.iq(imagePath)
+				If fullPath = String.Empty Then fullPath = imagePath
+				AddRow(list, images, name, name, status, StartTypeText(start), imagePath, StartTypeText(start), CStr(service.GetValue("ObjectName", String.Empty)), fullPath, CStr(service.GetValue("Description", String.Empty)))
+			Next
+		Else
+			For Each prcss As Process In Process.GetProcesses()
+				Dim fullPath As String = String.Empty
+				Try
+					fullPath = prcss.MainModule.FileName
+				Catch errExc As Exception
+				End Try
+				AddRow(list, images, CStr(prcss.Id), prcss.ProcessName, "Running", String.Empty, fullPath, String.Empty, String.Empty, fullPath, prcss.MainWindowTitle)
+			Next
+		End If
+	End Sub
+
+	''' <summary>
+	''' Automatic, Manual and Disabled as Autiomatic, Manual and Disabled in MainForm write them.
+	''' </summary>
+	Private Shared Function StartTypeText(ByVal start As StartType) As String
+		Select Case start
+			Case StartType.Automatic
+				Return "&Auto"
+			Case StartType.Manual
+				Return "Manua&l"
+			Case Else
+				Return start.ToString()
+		End Select
+	End Function
+
+	Private Shared Sub AddRow(ByVal list As ListView, ByVal images As ImageList, ByVal tag As String, ByVal text As String, ByVal status As String, ByVal startText As String, ByVal pathText As String, ByVal startName As String, ByVal logIn As String, ByVal fullPath As String, ByVal description As String)
+		images.Images.Add(ImageLoader.gq(fullPath, ImageSourceKind.Service, String.Empty))
+		Dim item As New ListViewItem(New String() {text, status, startText, pathText, status, startName, logIn, fullPath, description}, images.Images.Count - 1)
+		item.Tag = tag
+		list.Items.Add(item)
+	End Sub
+End Class

@@ -1,0 +1,143 @@
+/* Stand-in for kernel32's GetPrivateProfileStringW and WritePrivateProfileStringW, which this
+ * machine lacks (built as libkernel32.so beside the program). It reads and writes real INI files
+ * with the Windows rules: a NULL section lists the section names and a NULL key the key names,
+ * each ended by a null character; a NULL key deletes the section and a NULL value the key; the
+ * count returned excludes the terminating null. Mono hands the strings over as UTF-8 char*. */
+#include <stdio.h>
+#include <stdlib.h>
+#include <string.h>
+#include <strings.h>
+
+#define MAX_LINES 4096
+
+static char *lines[MAX_LINES];
+static int count;
+
+static char *trim(char *s) {
+    while (*s == ' ' || *s == '\t') s++;
+    char *end = s + strlen(s);
+    while (end > s && strchr(" \t\r\n", end[-1])) *--end = 0;
+    return s;
+}
+
+static void load(const char *file) {
+    char buf[4096];
+    FILE *f = fopen(file, "r");
+    count = 0;
+    if (!f) return;
+    while (count < MAX_LINES && fgets(buf, sizeof buf, f)) lines[count++] = strdup(trim(buf));
+    fclose(f);
+}
+
+static void save(const char *file) {
+    FILE *f = fopen(file, "w");
+    for (int i = 0; i < count; i++) {
+        if (f) fprintf(f, "%s\n", lines[i]);
+        free(lines[i]);
+    }
+    if (f) fclose(f);
+}
+
+/* The section name of a "[name]" line, or NULL. */
+static char *section_of(char *line, char *out) {
+    size_t n = strlen(line);
+    if (n < 2 || line[0] != '[' || line[n - 1] != ']') return NULL;
+    memcpy(out, line + 1, n - 2);
+    out[n - 2] = 0;
+    return out;
+}
+
+/* The key of a "key=value" line, copied into out; *value points at the value. */
+static char *key_of(char *line, char *out, char **value) {
+    char *eq = strchr(line, '=');
+    if (!eq || line[0] == ';') return NULL;
+    memcpy(out, line, eq - line);
+    out[eq - line] = 0;
+    *value = trim(eq + 1);
+    return trim(out);
+}
+
+/* Index of the section's header line, or -1. */
+static int find_section(const char *section) {
+    char name[4096];
+    for (int i = 0; i < count; i++)
+        if (section_of(lines[i], name) && strcasecmp(name, section) == 0) return i;
+    return -1;
+}
+
+/* Appends s and its null character to buf while it fits. */
+static int append(char *buf, int size, int used, const char *s) {
+    int n = strlen(s);
+    if (used + n + 2 > size) n = size - used - 2;
+    if (n < 0) return used;
+    memcpy(buf + used, s, n);
+    buf[used + n] = 0;
+    return used + n + 1;
+}
+
+int GetPrivateProfileStringW(const char *section, const char *key, const char *def, char *buf, int size, const char *file) {
+    char name[4096], *value;
+    int used = 0, start;
+    if (size <= 0) return 0;
+    load(file);
+    if (!section) {
+        for (int i = 0; i < count; i++)
+            if (section_of(lines[i], name)) used = append(buf, size, used, name);
+    } else if ((start = find_section(section)) >= 0) {
+        for (int i = start + 1; i < count && !section_of(lines[i], name); i++) {
+            if (!key_of(lines[i], name, &value)) continue;
+            if (!key) used = append(buf, size, used, name);
+            else if (strcasecmp(name, key) == 0) {
+                used = append(buf, size, 0, value) - 1;
+                save("/dev/null");
+                return used;
+            }
+        }
+    }
+    save("/dev/null");
+    if (!section || !key) {
+        buf[used] = 0;
+        return used > 0 ? used - 1 : 0;
+    }
+    used = append(buf, size, 0, def ? def : "") - 1;
+    return used < 0 ? 0 : used;
+}
+
+int WritePrivateProfileStringW(const char *section, const char *key, const char *value, const char *file) {
+    char name[4096], *old;
+    int start, end, i;
+    if (!section) return 0;
+    load(file);
+    start = find_section(section);
+    for (end = start + 1; start >= 0 && end < count && !section_of(lines[end], name); end++) {}
+    if (!key) {
+        if (start >= 0) {
+            for (i = start; i < end; i++) free(lines[i]);
+            memmove(lines + start, lines + end, (count - end) * sizeof *lines);
+            count -= end - start;
+        }
+    } else {
+        char line[8192];
+        snprintf(line, sizeof line, "%s=%s", key, value ? value : "");
+        if (start < 0 && value) {
+            snprintf(name, sizeof name, "[%s]", section);
+            lines[count++] = strdup(name);
+            start = count - 1;
+            end = count;
+        }
+        for (i = start + 1; start >= 0 && i < end; i++) {
+            if (!key_of(lines[i], name, &old) || strcasecmp(name, key) != 0) continue;
+            free(lines[i]);
+            if (value) lines[i] = strdup(line);
+            else memmove(lines + i, lines + i + 1, (--count - i) * sizeof *lines);
+            break;
+        }
+        if (start >= 0 && i == end && value && count < MAX_LINES) {
+            memmove(lines + end + 1, lines + end, (count - end) * sizeof *lines);
+            lines[end] = strdup(line);
+            count++;
+        }
+    }
+    save(file);
+    return 1;
+}
