@@ -5,6 +5,7 @@ using System.Windows.Forms;
 using Microsoft.Win32;
 using System.Diagnostics;
 using GDRSolutions.Controls;
+using StartupManager.Properties;
 
 
 public sealed partial class MainForm : System.Windows.Forms.Form
@@ -21,7 +22,7 @@ public sealed partial class MainForm : System.Windows.Forms.Form
 
         AddMenuImages();
 
-        Text = LimitValues.dk();
+        Text = AssemblyInfo.ProductName();
         
         Icon = ImageResources.db();
         
@@ -33,7 +34,7 @@ public sealed partial class MainForm : System.Windows.Forms.Form
     {
         DialogChoice choice = DialogChoice.None;
 
-        if(LicenseCheck.dq() == false)
+        if(LicenseChecker.IsLicensed() == false)
         {
             ExitConfirmDialog dlg = new ExitConfirmDialog();
             dlg.ShowDialog(this);
@@ -50,11 +51,11 @@ public sealed partial class MainForm : System.Windows.Forms.Form
 
     private bool testver(int vr, int rt)
     {
-        if (vr > LimitValues.fh())
+        if (vr > AssemblyInfo.FileMajorVersion())
             return true;
 
-        if (vr == LimitValues.fh())
-            if (rt > LimitValues.fj())
+        if (vr == AssemblyInfo.FileMajorVersion())
+            if (rt > AssemblyInfo.FileMinorVersion())
                 return true;
 
         return false;
@@ -193,16 +194,21 @@ public sealed partial class MainForm : System.Windows.Forms.Form
 
     private void aboutVTUS(object sender, EventArgs e)
     {
-        AboutDialog f = new AboutDialog();
+        AboutForm f = new AboutForm();
         DialogResult dr = f.ShowDialog(this);
 
 
 
     }
 
+    private void OpenCleaner(object sender, EventArgs e)
+    {
+        OpenControlP(Application.StartupPath + @"\cleaner");
+    }
+
     private void OpenOptions(object sender, EventArgs e)
     {
-        OptionsDialog od = new OptionsDialog();
+        OptionsForm od = new OptionsForm();
         DialogResult dr = od.ShowDialog(this);
     }
    #endregion
