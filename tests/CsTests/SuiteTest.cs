@@ -1,0 +1,102 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using GDRSolutions.Controls;
+using StartupManager.Properties;
+using Xunit;
+
+public class SuiteTest
+{
+    // Shows the suite; the not-registered dialog that opens first gets the button named.
+    static MainForm Start(string choice, out List<Form> opened)
+    {
+        MainForm suite = new MainForm();
+        opened = Ui.WithWindows(() => suite.Show(), w =>
+        {
+            if (w is ExitConfirmDialog) w.Controls.OfType<Button>().First(b => b.Text == choice).PerformClick();
+        });
+        Ui.Pump(200);
+        return suite;
+    }
+
+    // Clicks the toolbox where the item stands: a mouse press, then the click the form handles.
+    static List<Form> ClickItem(MainForm suite, string caption)
+    {
+        Toolbox toolbox = Ui.Field<Toolbox>(suite, "toolbx");
+        int row = 0;
+        foreach (ToolboxGroup g in toolbox.Groups.Values)
+        {
+            row++;
+            foreach (ToolboxItem i in g.Items)
+            {
+                if (i.Caption == caption) break;
+                row++;
+            }
+            if (g.Items.Any(i => i.Caption == caption)) break;
+        }
+        MouseEventArgs e = new MouseEventArgs(MouseButtons.Left, 1, 20, row * 24 + 12, 0);
+        return Ui.Answering(() =>
+        {
+            Ui.Invoke(toolbox, "OnMouseDown", e);
+            Ui.Invoke(toolbox, "OnMouseClick", e);
+        });
+    }
+
+    [Fact]
+    public void SuiteStartsBehindTheNotRegisteredDialogWithItsToolboxAndWelcome()
+    {
+        List<Form> opened;
+        MainForm suite = Start("Continue", out opened);
+        Assert.Single(opened.OfType<ExitConfirmDialog>());
+        Assert.True(suite.Visible);
+        Assert.Equal(AssemblyInfo.ProductName(), suite.Text);
+        Assert.NotNull(suite.Icon);
+        Toolbox toolbox = Ui.Field<Toolbox>(suite, "toolbx");
+        Assert.Equal(new[] { "System Optimization", "Information", "Tools" }, toolbox.Groups.Keys);
+        Assert.Equal(9, toolbox.Groups.Values.Sum(g => g.Items.Count));
+        Assert.IsType<WelcomePanel>(Ui.Field<Panel>(suite, "panel").Controls[0]);
+        suite.Close();
+    }
+
+    [Fact]
+    public void ExitInTheNotRegisteredDialogEndsTheProgram()
+    {
+        List<Form> opened;
+        MainForm suite = Start("Exit", out opened);
+        Assert.Equal(DialogChoice.Exit, opened.OfType<ExitConfirmDialog>().Single().cf);
+        Assert.False(suite.Visible);
+    }
+
+    [Fact]
+    public void PagesThatAreNotBesideTheSuiteShowTheWarning()
+    {
+        List<Form> opened;
+        MainForm suite = Start("Continue", out opened);
+        foreach (string caption in new[] { "System Tools", "Uninstaller" })
+        {
+            Form box = ClickItem(suite, caption).Single();
+            Assert.StartsWith("Error running this page: ", Ui.Message(box));
+            Assert.Equal(caption, Ui.Field<Toolbox>(suite, "toolbx").SelectedItem.Caption);
+        }
+        Assert.StartsWith("Error running this page: ", Ui.Message(Ui.Answering(() => Ui.Field<ToolStripMenuItem>(suite, "cleanUpLiteStripMenuItem").PerformClick()).Single()));
+        suite.Close();
+    }
+
+    [Fact]
+    public void ToolsMenuOpensPagesAboutAndOptionsAndFileExitCloses()
+    {
+        List<Form> opened;
+        MainForm suite = Start("Continue", out opened);
+        foreach (var item in new[] { Tuple.Create("homepageToolStripMenuItem", "HelpUrl"), Tuple.Create("downloadpageToolStripMenuItem", "ForumUrl") })
+        {
+            // Process.Start takes the address; where no browser opens it, the suite says so.
+            foreach (Form box in Ui.Answering(() => Ui.Field<ToolStripMenuItem>(suite, item.Item1).PerformClick()))
+                Assert.Equal("Cannot open page " + typeof(MainForm).Assembly.GetType("Program").GetField(item.Item2).GetValue(null), Ui.Message(box));
+        }
+        Assert.IsType<AboutForm>(Ui.Answering(() => Ui.Field<ToolStripMenuItem>(suite, "defragToolStripMenuItem").PerformClick()).Single());
+        Assert.IsType<OptionsForm>(Ui.Answering(() => Ui.Field<ToolStripMenuItem>(suite, "aboutToolStripMenuItem").PerformClick()).Single());
+        Ui.Field<ToolStripMenuItem>(suite, "exitToolStripMenuItem").PerformClick();
+        Assert.True(suite.IsDisposed);
+    }
+}
