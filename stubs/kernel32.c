@@ -2,11 +2,13 @@
  * machine lacks (built as libkernel32.so beside the program). It reads and writes real INI files
  * with the Windows rules: a NULL section lists the section names and a NULL key the key names,
  * each ended by a null character; a NULL key deletes the section and a NULL value the key; the
- * count returned excludes the terminating null. Mono hands the strings over as UTF-8 char*. */
+ * count returned excludes the terminating null. IniFile passes its inputs as wide strings and the
+ * buffer as UTF-8 char*, which Mono copies back. */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
 #include <strings.h>
+#include "utf16.h"
 
 #define MAX_LINES 4096
 
@@ -29,13 +31,15 @@ static void load(const char *file) {
     fclose(f);
 }
 
+static void release(void) {
+    for (int i = 0; i < count; i++) free(lines[i]);
+}
+
 static void save(const char *file) {
     FILE *f = fopen(file, "w");
-    for (int i = 0; i < count; i++) {
-        if (f) fprintf(f, "%s\n", lines[i]);
-        free(lines[i]);
-    }
+    for (int i = 0; f && i < count; i++) fprintf(f, "%s\n", lines[i]);
     if (f) fclose(f);
+    release();
 }
 
 /* The section name of a "[name]" line, or NULL. */
@@ -75,11 +79,12 @@ static int append(char *buf, int size, int used, const char *s) {
     return used + n + 1;
 }
 
-int GetPrivateProfileStringW(const char *section, const char *key, const char *def, char *buf, int size, const char *file) {
-    char name[4096], *value;
+int GetPrivateProfileStringW(const uint16_t *wsection, const uint16_t *wkey, const uint16_t *wdef, char *buf, int size, const uint16_t *wfile) {
+    char name[4096], *value, s[4096], k[4096], d[4096], file[4096];
+    const char *section = utf8(wsection, s, sizeof s), *key = utf8(wkey, k, sizeof k), *def = utf8(wdef, d, sizeof d);
     int used = 0, start;
     if (size <= 0) return 0;
-    load(file);
+    load(utf8(wfile, file, sizeof file));
     if (!section) {
         for (int i = 0; i < count; i++)
             if (section_of(lines[i], name)) used = append(buf, size, used, name);
@@ -87,24 +92,23 @@ int GetPrivateProfileStringW(const char *section, const char *key, const char *d
         for (int i = start + 1; i < count && !section_of(lines[i], name); i++) {
             if (!key_of(lines[i], name, &value)) continue;
             if (!key) used = append(buf, size, used, name);
-            else if (strcasecmp(name, key) == 0) {
-                used = append(buf, size, 0, value) - 1;
-                save("/dev/null");
-                return used;
-            }
+            else if (strcasecmp(name, key) == 0) def = value;
         }
     }
-    save("/dev/null");
     if (!section || !key) {
         buf[used] = 0;
-        return used > 0 ? used - 1 : 0;
+    } else {
+        used = append(buf, size, 0, def ? def : "");
+        used = used > 0 ? used - 1 : 0;
     }
-    used = append(buf, size, 0, def ? def : "") - 1;
-    return used < 0 ? 0 : used;
+    release();
+    return used;
 }
 
-int WritePrivateProfileStringW(const char *section, const char *key, const char *value, const char *file) {
-    char name[4096], *old;
+int WritePrivateProfileStringW(const uint16_t *wsection, const uint16_t *wkey, const uint16_t *wvalue, const uint16_t *wfile) {
+    char name[4096], *old, s[4096], k[4096], v[4096], file[4096];
+    const char *section = utf8(wsection, s, sizeof s), *key = utf8(wkey, k, sizeof k), *value = utf8(wvalue, v, sizeof v);
+    utf8(wfile, file, sizeof file);
     int start, end, i;
     if (!section) return 0;
     load(file);

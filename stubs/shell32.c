@@ -3,27 +3,16 @@
  * the file exists and records "verb file" in the log named by $SHELL32_LOG (default
  * /tmp/shell32-standin.log). For a missing file it fails with ERROR_FILE_NOT_FOUND. */
 #include <errno.h>
-#include <stdint.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <unistd.h>
+#include "utf16.h"
 
 typedef struct {
     uint32_t cbSize, fMask;
     void *hwnd;
     const uint16_t *lpVerb, *lpFile;
 } SHELLEXECUTEINFO;
-
-/* UTF-16 to UTF-8 for the characters of the Basic Multilingual Plane. */
-static void utf8(const uint16_t *s, char *out, size_t size) {
-    size_t n = 0;
-    for (; s && *s && n + 4 < size; s++) {
-        if (*s < 0x80) out[n++] = (char)*s;
-        else if (*s < 0x800) { out[n++] = 0xC0 | *s >> 6; out[n++] = 0x80 | (*s & 0x3F); }
-        else { out[n++] = 0xE0 | *s >> 12; out[n++] = 0x80 | (*s >> 6 & 0x3F); out[n++] = 0x80 | (*s & 0x3F); }
-    }
-    out[n] = 0;
-}
 
 int ShellExecuteExW(SHELLEXECUTEINFO *info) {
     char verb[256], file[4096];

@@ -14,17 +14,24 @@ Public NotInheritable Class ServiceListLoader
 		If ServiceManager.bu = "All Services" Then
 			Dim services As RegistryKey = Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Services")
 			For Each name As String In services.GetSubKeyNames()
+				' Each key is closed after reading, so that the next listing reads what sc changed.
 				Dim service As RegistryKey = services.OpenSubKey(name)
 				Dim imagePath As String = CStr(service.GetValue("ImagePath"))
-				If imagePath Is Nothing Then Continue For
 				Dim start As StartType = CType(CInt(service.GetValue("Start", StartType.Manual)), StartType)
+				Dim logIn As String = CStr(service.GetValue("ObjectName", String.Empty))
+				Dim description As String = CStr(service.GetValue("Description", String.Empty))
+				service.Close()
+				If imagePath Is Nothing Then Continue For
 				' The first listing of a service saves its start type.
 				If ServiceManager.bv(name) = StartType.Boot Then IniFile.WriteValue(ServiceManager.IniPath, "StartTypes", name, CStr(CInt(start)))
-				Dim status As String = If(ServiceManager.Sc("query " & name).Contains("RUNNING"), "Running", "Stopped")
+				Dim query As String = Nothing
+				ServiceManager.Sc("query " & name, query)
+				Dim status As String = If(query.Contains("RUNNING"), "Running", "Stopped")
 				Dim fullPath As String = PathResolver.iq(imagePath)
 				If fullPath = String.Empty Then fullPath = imagePath
-				AddRow(list, images, name, name, status, StartTypeText(start), imagePath, StartTypeText(start), CStr(service.GetValue("ObjectName", String.Empty)), fullPath, CStr(service.GetValue("Description", String.Empty)))
+				AddRow(list, images, name, name, status, StartTypeText(start), imagePath, StartTypeText(start), logIn, fullPath, description)
 			Next
+			services.Close()
 		Else
 			For Each prcss As Process In Process.GetProcesses()
 				Dim fullPath As String = String.Empty

@@ -66,14 +66,22 @@ Public Module ServiceManager
 	''' Runs sc with the arguments: "ok" on exit code 0, else what sc printed.
 	''' </summary>
 	Public Function Sc(ByVal arguments As String) As String
+		Dim output As String = Nothing
+		If Sc(arguments, output) = 0 Then Return "ok"
+		Return output.Trim()
+	End Function
+
+	''' <summary>
+	''' Runs sc with the arguments; returns its exit code and what it printed.
+	''' </summary>
+	Public Function Sc(ByVal arguments As String, ByRef output As String) As Integer
 		Dim info As New ProcessStartInfo("sc", arguments)
 		info.UseShellExecute = False
 		info.CreateNoWindow = True
 		info.RedirectStandardOutput = True
 		Dim prcss As Process = Process.Start(info)
-		Dim output As String = prcss.StandardOutput.ReadToEnd()
+		output = prcss.StandardOutput.ReadToEnd()
 		prcss.WaitForExit()
-		If prcss.ExitCode = 0 Then Return "ok"
-		Return output.Trim()
+		Return prcss.ExitCode
 	End Function
 End Module

@@ -5,17 +5,19 @@ Public NotInheritable Class IniFile
 #Region "Declarations"
 
     ''' <summary>
-    ''' Declare Unicode with the W entry point keeps non-ASCII names and values intact.
+    ''' Declare Unicode with the W entry point keeps non-ASCII names and values intact. The inputs are
+    ''' passed by value as wide strings, so Nothing reaches the function as a null pointer; only the
+    ''' buffer is passed back.
     ''' </summary>
     Private Declare Unicode Function GetPrivateProfileString Lib "kernel32" _
-            Alias "GetPrivateProfileStringW" (ByVal lpApplicationName As String, _
-            ByVal lpKeyName As String, ByVal lpDefault As String, _
+            Alias "GetPrivateProfileStringW" (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpApplicationName As String, _
+            <MarshalAs(UnmanagedType.LPWStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal lpDefault As String, _
             ByVal lpReturnedString As String, ByVal nSize As Int32, _
-            ByVal lpFileName As String) As Int32
+            <MarshalAs(UnmanagedType.LPWStr)> ByVal lpFileName As String) As Int32
 
     Private Declare Unicode Function WritePrivateProfileString Lib "kernel32" _
-            Alias "WritePrivateProfileStringW" (ByVal lpApplicationName As String, _
-            ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) _
+            Alias "WritePrivateProfileStringW" (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpApplicationName As String, _
+            <MarshalAs(UnmanagedType.LPWStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal lpFileName As String) _
             As Int32
 
 #End Region

@@ -27,7 +27,7 @@ Public Module Ui
     Dim known As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
     Dim opened As New List(Of Form)
     Dim timer As New Timer()
-    timer.Interval = 50
+    timer.Interval = 1
     AddHandler timer.Tick, Sub()
                              For Each window As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                If known.Contains(window) OrElse Not window.Visible Then Continue For
