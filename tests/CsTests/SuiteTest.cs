@@ -1,5 +1,7 @@
 using System;
 using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using GDRSolutions.Controls;
@@ -81,6 +83,47 @@ public class SuiteTest
         }
         Assert.StartsWith("Error running this page: ", Ui.Message(Ui.Answering(() => Ui.Field<ToolStripMenuItem>(suite, "cleanUpLiteStripMenuItem").PerformClick()).Single()));
         suite.Close();
+    }
+
+    static string Run(string command, string arguments)
+    {
+        ProcessStartInfo info = new ProcessStartInfo(command, arguments) { UseShellExecute = false, RedirectStandardOutput = true };
+        using (Process p = Process.Start(info))
+        {
+            string output = p.StandardOutput.ReadToEnd();
+            p.WaitForExit();
+            return output.Trim();
+        }
+    }
+
+    [Fact]
+    public void ServicesPageStartsTheServicesWindow()
+    {
+        // The suite starts StartupPath\services: here StartupPath is the test runner's, so a page
+        // there hands on to the services command that the build puts beside the suite.
+        string services = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(typeof(SuiteTest).Assembly.Location), "../../../../../bin/services"));
+        string page = Path.Combine(Application.StartupPath, "services");
+        File.WriteAllText(page, "#!/bin/sh\nexec " + services + "\n");
+        Run("chmod", "+x " + page);
+        List<Form> opened;
+        MainForm suite = Start("Continue", out opened);
+        try
+        {
+            Assert.Empty(ClickItem(suite, "Services"));
+            string started = "";
+            for (int wait = 0; wait < 50 && started == ""; wait++)
+            {
+                Ui.Pump(100);
+                started = Run("pgrep", "-f " + services + ".exe");
+            }
+            Assert.NotEqual("", started);
+        }
+        finally
+        {
+            Run("pkill", "-f " + services + ".exe");
+            File.Delete(page);
+            suite.Close();
+        }
     }
 
     [Fact]
