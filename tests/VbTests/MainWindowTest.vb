@@ -36,6 +36,16 @@ Public Class MainWindowTest
     Assert.True(row.Checked)
     Assert.Equal("/bin/true", Value(RunKey, "TestEntry"))
 
+    ' Started with an argument, the window selects that entry.
+    Dim argument As Reflection.FieldInfo = GetType(MainWindow).Assembly.GetType("StartupManager.Properties.Program").GetField("StartupArgument")
+    argument.SetValue(Nothing, "TestEntry")
+    Dim second As New MainWindow()
+    second.Show()
+    Assert.Equal("TestEntry", second.ca.SelectedItems(0).Text)
+    second.Hide()
+    argument.SetValue(Nothing, String.Empty)
+    StartupManager.Properties.MainForm.MainWindow = window
+
     row.Selected = True
     WithWindows(Sub() commands(1).PerformClick(), Sub(shown) Enter(shown, "TestEntry2", "/bin/false"))
     Assert.Null(Value(RunKey, "TestEntry"))

@@ -9,7 +9,20 @@ Public Class ServicesTest
 
   Private ReadOnly window As MainForm
   Private ReadOnly list As ListView
-  Private ReadOnly opened As List(Of Form)
+  Private ReadOnly progress As New ProgressWatch()
+
+  ''' <summary>
+  ''' Notes whether the progress window is open while the window's messages pass.
+  ''' </summary>
+  Private Class ProgressWatch
+    Implements IMessageFilter
+    Public Seen As Boolean
+
+    Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+      Seen = Seen OrElse Application.OpenForms.OfType(Of ProgressForm)().Any()
+      Return False
+    End Function
+  End Class
 
   Public Sub New()
     Dispose()
@@ -22,7 +35,9 @@ Public Class ServicesTest
     ServiceManager.bu = "All Services"
     AppSettings.ih = "testbeta"
     window = New MainForm()
-    opened = WithWindows(Sub() window.Show(), Sub(shown) Return)
+    Application.AddMessageFilter(progress)
+    WithWindows(Sub() window.Show(), Sub(shown) Return)
+    Application.RemoveMessageFilter(progress)
     Pump()
     list = Field(Of ListView)(window, "section2SlcVw")
   End Sub
@@ -61,7 +76,8 @@ Public Class ServicesTest
 
   <Fact>
   Public Sub WindowStartsWithTheServicesBehindItsProgressWindowAndSelectsTheArgument()
-    Assert.Single(opened.OfType(Of ProgressForm)())
+    Assert.True(progress.Seen)
+    Assert.Empty(Application.OpenForms.OfType(Of ProgressForm)())
     Assert.Equal("All services", Field(Of ToolStripStatusLabel)(window, "stsPnlTstrpts").Text)
     Assert.Equal("Items: " & list.Items.Count, Field(Of ToolStripStatusLabel)(window, "srvcsNumberTstrpts").Text)
     Assert.Equal("testbeta", CStr(list.SelectedItems(0).Tag))
