@@ -29,7 +29,7 @@ Public NotInheritable Class ServiceListLoader
 				Dim status As String = If(query.Contains("RUNNING"), "Running", "Stopped")
 				Dim fullPath As String = PathResolver.iq(imagePath)
 				If fullPath = String.Empty Then fullPath = imagePath
-				AddRow(list, images, name, name, status, StartTypeText(start), imagePath, StartTypeText(start), logIn, fullPath, description)
+				AddRow(list, images, name, name, status, StartTypeText(start), imagePath, logIn, fullPath, description)
 			Next
 			services.Close()
 		Else
@@ -39,7 +39,7 @@ Public NotInheritable Class ServiceListLoader
 					fullPath = prcss.MainModule.FileName
 				Catch errExc As Exception
 				End Try
-				AddRow(list, images, CStr(prcss.Id), prcss.ProcessName, "Running", String.Empty, fullPath, String.Empty, String.Empty, fullPath, prcss.MainWindowTitle)
+				AddRow(list, images, CStr(prcss.Id), prcss.ProcessName, "Running", String.Empty, fullPath, String.Empty, fullPath, prcss.MainWindowTitle)
 			Next
 		End If
 	End Sub
@@ -58,9 +58,9 @@ Public NotInheritable Class ServiceListLoader
 		End Select
 	End Function
 
-	Private Shared Sub AddRow(ByVal list As ListView, ByVal images As ImageList, ByVal tag As String, ByVal text As String, ByVal status As String, ByVal startText As String, ByVal pathText As String, ByVal startName As String, ByVal logIn As String, ByVal fullPath As String, ByVal description As String)
+	Private Shared Sub AddRow(ByVal list As ListView, ByVal images As ImageList, ByVal tag As String, ByVal text As String, ByVal status As String, ByVal startText As String, ByVal pathText As String, ByVal logIn As String, ByVal fullPath As String, ByVal description As String)
 		images.Images.Add(ImageLoader.gq(fullPath, ImageSourceKind.Service, String.Empty))
-		Dim item As New ListViewItem(New String() {text, status, startText, pathText, status, startName, logIn, fullPath, description}, images.Images.Count - 1)
+		Dim item As New ListViewItem(New String() {text, status, startText, pathText, status, startText, logIn, fullPath, description}, images.Images.Count - 1)
 		item.Tag = tag
 		list.Items.Add(item)
 	End Sub

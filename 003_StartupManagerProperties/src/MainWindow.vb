@@ -63,7 +63,8 @@ Public NotInheritable Class MainWindow
       For Each isChecked As Boolean In New Boolean() {True, False}
         Dim place As String = Me._Repository.fg(category, isChecked)
         For Each entry As KeyValuePair(Of String, String) In Me._Repository.Entries(place)
-          Dim iconFile As String = entry.Value.Split(New Char() {""""c}, StringSplitOptions.RemoveEmptyEntries)(0).Trim()
+          ' The icon file is the command's first part, its quotes stripped ("" for an empty command).
+          Dim iconFile As String = (entry.Value.Split(""""c).FirstOrDefault(Function(part) part.Trim() <> String.Empty) & String.Empty).Trim()
           Dim row As ListViewItem = Me.ca.Items.Add(New ListViewItem(New String() {entry.Key, entry.Value, place, category, If(isChecked, "Enabled", "Disabled"), iconFile}))
           row.Checked = isChecked
         Next
