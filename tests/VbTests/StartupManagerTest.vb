@@ -6,6 +6,7 @@ Public Class StartupManagerTest
     For Each pattern As Boolean() In New Boolean()() {New Boolean() {True, False, True, False}, New Boolean() {False, True, False, True}}
       Dim options As New OptionsForm()
       options.Show()
+      Pump(100)
       Dim boxes As String() = {"_ChbxWinDirIsChecked", "_ChbxUsrDirIsChecked", "_ChbxRegusrrnIsChecked", "_ChbxRegmchrnIsChecked"}
       For i As Integer = 0 To 3
         Field(Of CheckBox)(options, boxes(i)).Checked = pattern(i)
@@ -27,6 +28,7 @@ Public Class StartupManagerTest
   Public Sub EntryDialogRefusesEmptyNameThenPathThenCategory()
     Dim entry As New StartupManager.Properties.MainForm()
     entry.Show()
+    Pump(100)
     Invoke(entry, "_EventTimerTick", Nothing, EventArgs.Empty)
     Dim name As TextBox = Field(Of TextBox)(entry, "_TextName")
     Dim path As TextBox = Field(Of TextBox)(entry, "_TextPath")
