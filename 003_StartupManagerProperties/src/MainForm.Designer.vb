@@ -96,6 +96,7 @@ Partial Public NotInheritable Class MainForm
         Me._TextPath.Name = StringResolver.ResolveString(497120505)
         Me._TextPath.Size = New System.Drawing.Size(281, 20)
         Me._TextPath.TabIndex = 6
+        AddHandler Me._TextPath.TextChanged, New System.EventHandler(AddressOf Me._EventTextPathChanged)
         '
         'ComboCategory
         '

@@ -35,6 +35,15 @@ Public Class StartupManagerTest
     Dim category As ComboBox = Field(Of ComboBox)(entry, "_ComboCategory")
     Assert.Equal("#20565", name.Text)
     Assert.Equal("#14036", category.Text)
+    ' Typing the path of an .ico file shows that icon in place of the blank one.
+    Dim iconPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "entry-test.ico")
+    Using file As IO.Stream = IO.File.Create(iconPath)
+      IconProvider.hv().Save(file)
+    End Using
+    Dim picture As PictureBox = Field(Of PictureBox)(entry, "_PictureIcon")
+    Dim blank As Image = picture.Image
+    path.Text = iconPath
+    Assert.NotSame(blank, picture.Image)
 
     name.Text = String.Empty
     path.Text = "/bin/true"
