@@ -35,11 +35,19 @@ Public NotInheritable Class ServiceListLoader
 		Else
 			For Each prcss As Process In Process.GetProcesses()
 				Dim fullPath As String = String.Empty
+				Dim name, title As String
 				Try
 					fullPath = prcss.MainModule.FileName
 				Catch errExc As Exception
 				End Try
-				AddRow(list, images, CStr(prcss.Id), prcss.ProcessName, "Running", String.Empty, fullPath, String.Empty, fullPath, prcss.MainWindowTitle)
+				' A process that has ended since the listing can no longer be read; it is left out.
+				Try
+					name = prcss.ProcessName
+					title = prcss.MainWindowTitle
+				Catch errExc As Exception
+					Continue For
+				End Try
+				AddRow(list, images, CStr(prcss.Id), name, "Running", String.Empty, fullPath, String.Empty, fullPath, title)
 			Next
 		End If
 	End Sub

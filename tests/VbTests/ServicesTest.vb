@@ -140,7 +140,14 @@ Public Class ServicesTest
   <Fact>
   Public Sub RefreshServicesListShowsTheProcessesAfterItsWarningAndCloseTheServices()
     Dim sleeper As Process = Process.Start("sleep", "600")
-    Dim warning As Form = Answering(Sub() Field(Of Button)(window, "refreshSrvcsLstsBtn").PerformClick()).First()
+    ' Short-lived processes come and go while the list loads; one that has ended is left out.
+    Dim churn As Process = Process.Start("sh", "-c ""while :; do sleep 0.1; done""")
+    Dim warning As Form
+    Try
+      warning = Answering(Sub() Field(Of Button)(window, "refreshSrvcsLstsBtn").PerformClick()).First()
+    Finally
+      churn.Kill()
+    End Try
     Assert.StartsWith("Applications and Processes show", Message(warning))
     Assert.Equal("Applications and processes", Field(Of ToolStripStatusLabel)(window, "stsPnlTstrpts").Text)
     ' Ending a process: Prop. on its row, answered Yes.
