@@ -479,8 +479,8 @@ Public NotInheritable Class MainForm
 					' in Tag.
 					Dim savedType As StartType = ServiceManager.bv(CStr(chItm.Tag))
 					' Rows whose saved value is 0 are left alone. So are rows whose current column
-					' 2 text already appears in the saved type's name.
-					If Not (savedType = 0 OrElse savedType.ToString().Contains(chItm.SubItems(2).Text)) Then
+					' 2 text, without its "&", already appears in the saved type's name.
+					If Not (savedType = 0 OrElse savedType.ToString().Contains(chItm.SubItems(2).Text.Replace("&", String.Empty))) Then
 						' Red marks the row being changed, and DoEvents repaints it before the
 						' blocking call.
 						chItm.BackColor = Color.Red
@@ -515,7 +515,7 @@ Public NotInheritable Class MainForm
 				MessageBox.Show("No saved startup type for this service.", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Information)
 				Exit Sub
 			End If
-			If savedType.ToString().Contains(section2SlcVw.SelectedItems(0).SubItems(2).Text) Then
+			If savedType.ToString().Contains(section2SlcVw.SelectedItems(0).SubItems(2).Text.Replace("&", String.Empty)) Then
 				MessageBox.Show(section2SlcVw.SelectedItems(0).Text & " already has the saved startup type.", "Restore", MessageBoxButtons.OK, MessageBoxIcon.Information)
 			Else
 				If MessageBox.Show("Set """ & section2SlcVw.SelectedItems(0).Text & """ to " & savedType.ToString() & "?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
@@ -546,7 +546,7 @@ Public NotInheritable Class MainForm
 		' row is reselected.
 		Dim idxOfSelectedItm As Short = CShort(section2SlcVw.SelectedItems(0).Index)
 		Try
-			If section2SlcVw.SelectedItems(0).SubItems(4).Text = "Stopped" Then
+			If section2SlcVw.SelectedItems(0).SubItems(4).Text <> "Stopped" Then
 				If MessageBox.Show(section2SlcVw.SelectedItems(0).Text & " isn't stopped. Break clear?", "Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
 					Exit Sub
 				End If

@@ -189,9 +189,14 @@ Public Class ServicesTest
   Public Sub DeleteRemovesTheServiceAndSelectsTheNextRow()
     ServiceManager.Sc("create testdelta binPath= /bin/true")
     Click("startSelectSrvcTsbtn")
+    ' A running service is asked about as not stopped; No keeps it.
+    SelectRow("testalpha")
+    Assert.Equal("testalpha isn't stopped. Break clear?", Message(Click("propetiesTsbtn", DialogResult.No).Single()))
+    Assert.NotNull(Row("testalpha"))
     Dim index As Integer = SelectRow("testdelta").Index
     Dim question As Form = Click("propetiesTsbtn", DialogResult.Yes).Single()
     Assert.Equal("Delete", question.Text)
+    Assert.Equal("Do you really want to remove ""testdelta""?", Message(question))
     Assert.Null(Row("testdelta"))
     Assert.Null(Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Services\testdelta"))
     Assert.Equal(If(index = list.Items.Count, 0, index), list.SelectedItems(0).Index)
@@ -199,22 +204,25 @@ Public Class ServicesTest
 
   <Fact>
   Public Sub SavedStartTypesAreRestoredForTheRowAndForAll()
-    SelectRow("testbeta")
-    Assert.Equal("testbeta already has the saved startup type.", Message(Click("serviceskeyitemTsmnui").Single()))
-    Dim alpha As ListViewItem = SelectRow("testalpha")
+    For Each name As String In New String() {"testbeta", "testalpha", "testgamma"}
+      SelectRow(name)
+      Assert.Equal(name & " already has the saved startup type.", Message(Click("serviceskeyitemTsmnui").Single()))
+    Next
+    Dim gamma As ListViewItem = SelectRow("testgamma")
     Click("disabledTsbtn")
     Dim boxes As List(Of Form) = Click("serviceskeyitemTsmnui", DialogResult.Yes)
-    Assert.Equal("Set ""testalpha"" to Automatic?", Message(boxes(0)))
-    Assert.Equal("&Auto", alpha.SubItems(2).Text)
-    Assert.Equal(2, StartValue("testalpha"))
+    Assert.Equal("Set ""testgamma"" to Manual?", Message(boxes(0)))
+    Assert.Equal("Manua&l", gamma.SubItems(2).Text)
+    Assert.Equal(3, StartValue("testgamma"))
 
-    Click("disabledTsbtn")
-    SelectRow("testgamma")
+    ' Restoring all marks and sets only the changed row.
+    Dim alpha As ListViewItem = SelectRow("testalpha")
     Click("disabledTsbtn")
     Click("servicesItemTsmnui", DialogResult.Yes)
     Assert.Equal("&Auto", alpha.SubItems(2).Text)
-    Assert.Equal(3, StartValue("testgamma"))
-    Assert.Equal("Manua&l", Row("testgamma").SubItems(2).Text)
+    Assert.Equal(2, StartValue("testalpha"))
+    Assert.Equal(Color.White, alpha.BackColor)
+    Assert.NotEqual(Color.White, gamma.BackColor)
   End Sub
 
   <Fact>
