@@ -2,8 +2,8 @@
  * machine lacks (built as libkernel32.so beside the program). It reads and writes real INI files
  * with the Windows rules: a NULL section lists the section names and a NULL key the key names,
  * each ended by a null character; a NULL key deletes the section and a NULL value the key; the
- * count returned excludes the terminating null. IniFile passes its inputs as wide strings and the
- * buffer as UTF-8 char*, which Mono copies back. */
+ * count returned excludes the terminating null and counts UTF-16 characters, as Windows does.
+ * IniFile passes its inputs as wide strings and the buffer as UTF-8 char*, which Mono copies back. */
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
@@ -79,6 +79,13 @@ static int append(char *buf, int size, int used, const char *s) {
     return used + n + 1;
 }
 
+/* The number of UTF-16 characters in the first n bytes of the UTF-8 text: its non-continuation bytes. */
+static int units(const char *buf, int n) {
+    int u = 0;
+    for (int i = 0; i < n; i++) u += ((unsigned char)buf[i] & 0xC0) != 0x80;
+    return u;
+}
+
 int GetPrivateProfileStringW(const uint16_t *wsection, const uint16_t *wkey, const uint16_t *wdef, char *buf, int size, const uint16_t *wfile) {
     char name[4096], *value, s[4096], k[4096], d[4096], file[4096];
     const char *section = utf8(wsection, s, sizeof s), *key = utf8(wkey, k, sizeof k), *def = utf8(wdef, d, sizeof d);
@@ -102,7 +109,7 @@ int GetPrivateProfileStringW(const uint16_t *wsection, const uint16_t *wkey, con
         used = used > 0 ? used - 1 : 0;
     }
     release();
-    return used;
+    return units(buf, used);
 }
 
 int WritePrivateProfileStringW(const uint16_t *wsection, const uint16_t *wkey, const uint16_t *wvalue, const uint16_t *wfile) {

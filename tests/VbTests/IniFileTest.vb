@@ -17,6 +17,12 @@ Public Class IniFileTest
     IniFile.DeleteSection(path, "First")
     Assert.Equal("Second" & vbNullChar, IniFile.ReadSectionNames(path))
     Assert.Equal("[Second]" & vbLf & "three=3" & vbLf, IO.File.ReadAllText(path))
+
+    ' Non-ASCII names and values come back exactly.
+    IniFile.WriteValue(path, "Straße", "schlüssel", "Grüße €")
+    Assert.Equal("Grüße €", IniFile.ReadValue(path, "Straße", "schlüssel"))
+    Assert.Equal("Second" & vbNullChar & "Straße" & vbNullChar, IniFile.ReadSectionNames(path))
+    Assert.Equal("schlüssel" & vbNullChar, IniFile.ReadKeyNames(path, "Straße"))
     IO.File.Delete(path)
   End Sub
 End Class
