@@ -235,5 +235,16 @@ Public Class ServicesTest
     SelectRow("testgamma")
     Assert.NotEmpty(Message(Click("stopSelectSrvcTsbtn").Single()))
     Assert.Equal("properties /bin/sleep", IO.File.ReadAllText(log).Trim())
+
+    ' Pause on a stopped service opens the services console (its stand-in logs the arguments).
+    Dim console As String = "/tmp/services-msc-standin.log"
+    IO.File.Delete(console)
+    SelectRow("testbeta")
+    Click("pauseSelectSrvcTsbtn")
+    For wait As Integer = 1 To 100
+      If IO.File.Exists(console) Then Exit For
+      Pump(50)
+    Next
+    Assert.Equal("/Showmenu /bin/true", IO.File.ReadAllText(console).Trim())
   End Sub
 End Class
