@@ -31,7 +31,7 @@ Public NotInheritable Class MainForm
 	End Sub
 
 	Private Sub servicesForm_Load(ByVal sender As Object, ByVal e As EventArgs)
-		' Lets slctBackgndWrkr_DoWork touch list items from its worker thread. Without this, the
+		' Lets slctBackgndWrkr_DoWork walk the list's items from its worker thread. Without this, the
 		' debugger raises InvalidOperationException on the first cross-thread access.
 		CheckForIllegalCrossThreadCalls = False
 		LoadServiceList()
@@ -55,10 +55,13 @@ Public NotInheritable Class MainForm
 
 #Region "Slct background worker"
 	Private Sub slctBackgndWrkr_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+		' Only the walk runs here; each row is changed and repainted on the UI thread.
 		For Each chItm As ListViewItem In section2SlcVw.Items
-			chItm.EnsureVisible()
-			lstVwItem(chItm)
-			System.Windows.Forms.Application.DoEvents()
+			Invoke(New MethodInvoker(Sub()
+				chItm.EnsureVisible()
+				lstVwItem(chItm)
+				System.Windows.Forms.Application.DoEvents()
+			End Sub))
 		Next
 	End Sub
 

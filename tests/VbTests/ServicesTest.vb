@@ -117,11 +117,17 @@ Public Class ServicesTest
     Assert.Equal("/bin/sleep", Row("testalpha").SubItems(6).Text)
     Assert.Equal(Color.DarkOrange, Row("testalpha").ForeColor)
     Assert.Equal("LocalSystem", Row("testgamma").SubItems(6).Text)
-    Click("quitSelectSrvcTsmnui")
-    For wait As Integer = 1 To 100
-      If list.Enabled Then Exit For
-      Pump(50)
-    Next
+    ' The worker changes no row from its own thread: the cross-thread check stays quiet.
+    Control.CheckForIllegalCrossThreadCalls = True
+    Try
+      Click("quitSelectSrvcTsmnui")
+      For wait As Integer = 1 To 100
+        If list.Enabled Then Exit For
+        Pump(50)
+      Next
+    Finally
+      Control.CheckForIllegalCrossThreadCalls = False
+    End Try
     Assert.Equal("Impossible open file properties", Row("testgamma").SubItems(6).Text)
     Assert.Equal(Color.Red, Row("testgamma").ForeColor)
   End Sub
