@@ -474,6 +474,7 @@ Public NotInheritable Class MainForm
 	Public Sub ApplyAllStartTypes()
 		If MessageBox.Show("Do you want to restore the saved startup type of all services?", "Restore all", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
 			Cursor = Cursors.WaitCursor
+			Dim allRestored As Boolean = True
 			For Each chItm As ListViewItem In section2SlcVw.Items
 				' Each row has its own Try, so a failure on one service doesn't stop the rest.
 				Try
@@ -496,16 +497,22 @@ Public NotInheritable Class MainForm
 							Case StartType.Disabled
 								Disabled(chItm)
 						End Select
+						' A change that failed leaves column 2 as it was.
+						allRestored = allRestored AndAlso savedType.ToString().Contains(chItm.SubItems(2).Text.Replace("&", String.Empty))
 						chItm.BackColor = Color.White
 						System.Windows.Forms.Application.DoEvents()
 					End If
 				Catch errExc As Exception
-
+					allRestored = False
 				End Try
 				System.Windows.Forms.Application.DoEvents()
 			Next
 			Cursor = Cursors.Default
-			MessageBox.Show("All services have been restored.", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Information)
+			If allRestored Then
+				MessageBox.Show("All services have been restored.", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Information)
+			Else
+				MessageBox.Show("Some services could not be restored.", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+			End If
 		End If
 		section2SlcVw_SelectedIndexChanged(Nothing, Nothing)
 	End Sub
