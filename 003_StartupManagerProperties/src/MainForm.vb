@@ -66,6 +66,7 @@ Partial Public NotInheritable Class MainForm
 
   Private Sub _EventBtnOk(ByVal sender As Object, ByVal e As EventArgs)
     Dim isChecked As Boolean
+    Dim oldRow As ListViewItem = Nothing
 
     Try
       ' Fields are checked in order: name, path, category. The first empty one shows a message and
@@ -88,6 +89,7 @@ Partial Public NotInheritable Class MainForm
       ' In edit mode the old row's checked state is kept and the row leaves the list before the
       ' entry is re-added. New entries start checked.
       If Me.Text = StringResolver.ResolveString(497112480) Then
+        oldRow = MainForm.MainWindow.ca.SelectedItems(0)
         isChecked = MainForm.MainWindow.ca.SelectedItems(0).Checked
         Me._Repository.fg(MainForm.MainWindow.ca.SelectedItems(0))
         ListHelper.RemoveSelectedEntries(MainForm.MainWindow.ca)
@@ -99,9 +101,15 @@ Partial Public NotInheritable Class MainForm
       MainForm.MainWindow.eb()
       Application.DoEvents()
     Catch ex As Exception
+      ' An edited entry that already left the list and its place is written back there.
+      If oldRow IsNot Nothing AndAlso oldRow.ListView Is Nothing Then
+        Me._Repository.fg(Me._Repository.fg(oldRow.SubItems(3).Text, oldRow.Checked), oldRow.Text, oldRow.SubItems(1).Text)
+        MainForm.MainWindow.eb()
+      End If
+      MessageBox.Show(ex.Message, Program.MessageCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Try
 
-    ' Any exception above is discarded, and the form still closes.
+    ' Any exception above is shown, and the form still closes.
     Me.Close()
   End Sub
 

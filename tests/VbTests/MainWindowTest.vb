@@ -9,7 +9,8 @@ Public Class MainWindowTest
     Invoke(window, "_EventTimerTick", Nothing, EventArgs.Empty)
     Field(Of TextBox)(window, "_TextName").Text = name
     Field(Of TextBox)(window, "_TextPath").Text = path
-    Field(Of Button)(window, "_BtnOk").PerformClick()
+    ' Pressed from the message loop, so that a message box it shows can be answered.
+    window.BeginInvoke(New MethodInvoker(AddressOf Field(Of Button)(window, "_BtnOk").PerformClick))
   End Sub
 
   Private Shared Function Value(ByVal key As String, ByVal name As String) As Object
@@ -52,6 +53,15 @@ Public Class MainWindowTest
     Assert.Equal("/bin/false", Value(RunKey, "TestEntry2"))
     row = window.ca.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = "TestEntry2")
     Assert.True(row.Checked)
+
+    ' An edit that can't be written (a name too long for the registry) shows why and keeps the entry.
+    row.Selected = True
+    Dim refused As List(Of Form) = WithWindows(Sub() commands(1).PerformClick(), Sub(opened)
+                                                                               If TypeOf opened Is StartupManager.Properties.MainForm Then Enter(opened, New String("x"c, 256), "/bin/true") Else opened.DialogResult = DialogResult.OK
+                                                                             End Sub)
+    Assert.Contains("255", Message(refused(1)))
+    Assert.Equal("/bin/false", Value(RunKey, "TestEntry2"))
+    row = window.ca.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = "TestEntry2")
 
     row.Checked = False
     Assert.Null(Value(RunKey, "TestEntry2"))
