@@ -47,11 +47,10 @@ Partial Public NotInheritable Class MainForm
       path = path.Split(New Char() {""""c})(1)
     End If
 
-    ' When the typed file exists, the stored icon path is preselected, not the typed one.
-    ' Otherwise the dialog starts in Program Files.
+    ' When the typed file exists, it is preselected. Otherwise the dialog starts in Program Files.
     If System.IO.File.Exists(path) Then
       Try
-        Me._OpenFileDialog.FileName = Me._IconPath
+        Me._OpenFileDialog.FileName = path
       Catch ex As Exception
         Me._OpenFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString()
       End Try
