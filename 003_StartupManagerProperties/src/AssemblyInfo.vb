@@ -2,6 +2,8 @@ Public NotInheritable Class AssemblyInfo
 
 #Region " Fields -- Private "
   Private Shared _VersionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetEntryAssembly().Location)
+  ' Held for the whole run, so that the mutex stays while this instance runs.
+  Private Shared _AppMutex As System.Threading.Mutex
 
 #End Region
 
@@ -35,9 +37,9 @@ Public NotInheritable Class AssemblyInfo
   Public Shared Function IsFirstInstance() As Boolean
     'Esta función comprueba si el programa ya está en ejecución.
     Dim _AppInstance As Boolean
-    Dim _AppMutex As New System.Threading.Mutex(False, StringResolver.ResolveString(497122107) & AssemblyInfo.ProcessName(), _AppInstance)
+    _AppMutex = New System.Threading.Mutex(False, StringResolver.ResolveString(497122107) & AssemblyInfo.ProcessName(), _AppInstance)
 
-    If _AppInstance = False Then
+    If _AppInstance = True Then
       Return True
     Else
       Return False

@@ -64,6 +64,19 @@ Public Class StartupManagerTest
   End Sub
 
   <Fact>
+  Public Sub OnlyTheFirstInstanceIsFirstAlsoAfterACollection()
+    ' Asked on a thread that then ends, so that no stack still holds what the check made.
+    Dim first As Boolean
+    Dim asking As New Threading.Thread(Sub() first = AssemblyInfo.IsFirstInstance())
+    asking.Start()
+    asking.Join()
+    Assert.True(first)
+    GC.Collect()
+    GC.WaitForPendingFinalizers()
+    Assert.False(AssemblyInfo.IsFirstInstance())
+  End Sub
+
+  <Fact>
   Public Sub AboutWindowOpensWithItsIcon()
     Dim about As New AboutForm()
     about.Show()
