@@ -598,7 +598,9 @@ Public NotInheritable Class MainForm
 		startSelectSrvcBtn.Enabled = False
 		' The button stays disabled while the modal dialog is open and is re-enabled when it
 		' closes.
-		Call New AboutForm().ShowDialog()
+		Using about As New AboutForm()
+			about.ShowDialog()
+		End Using
 		startSelectSrvcBtn.Enabled = True
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 	End Sub

@@ -124,12 +124,16 @@ Public NotInheritable Class MainWindow
   End Sub
 
   Private Sub _EventOptions(ByVal sender As Object, ByVal e As EventArgs)
-    Call New OptionsForm().ShowDialog(Me)
+    Using options As New OptionsForm()
+      options.ShowDialog(Me)
+    End Using
     Me.eb()
   End Sub
 
   Private Sub _EventAbout(ByVal sender As Object, ByVal e As EventArgs)
-    Call New AboutForm().ShowDialog(Me)
+    Using about As New AboutForm()
+      about.ShowDialog(Me)
+    End Using
   End Sub
 #End Region
 

@@ -196,6 +196,7 @@ public sealed partial class MainForm : System.Windows.Forms.Form
     {
         AboutForm f = new AboutForm();
         DialogResult dr = f.ShowDialog(this);
+        f.Dispose();
 
 
 
@@ -210,6 +211,7 @@ public sealed partial class MainForm : System.Windows.Forms.Form
     {
         OptionsForm od = new OptionsForm();
         DialogResult dr = od.ShowDialog(this);
+        od.Dispose();
     }
    #endregion
 
