@@ -102,7 +102,7 @@ Partial Public NotInheritable Class MainForm
     Catch ex As Exception
       ' An edited entry that already left the list and its place is written back there.
       If oldRow IsNot Nothing AndAlso oldRow.ListView Is Nothing Then
-        Me._Repository.fg(Me._Repository.fg(oldRow.SubItems(3).Text, oldRow.Checked), oldRow.Text, oldRow.SubItems(1).Text)
+        Me._Repository.fg(oldRow.SubItems(2).Text, oldRow.Text, oldRow.SubItems(1).Text)
         MainForm.MainWindow.eb()
       End If
       MessageBox.Show(ex.Message, Program.MessageCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
