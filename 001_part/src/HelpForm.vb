@@ -20,6 +20,6 @@ Public NotInheritable Class HelpForm
 		FormBorderStyle = FormBorderStyle.FixedDialog
 		StartPosition = FormStartPosition.CenterParent
 		Text = "Tooltip"
-		Icon = IconProvider.hv()
+		Icon = IconProvider.ProgramIcon()
 	End Sub
 End Class

@@ -16,7 +16,7 @@ Public NotInheritable Class MainForm
 
 	Private Sub EseguiOperazioniPostInit()
 		Me.Text = AssemblyInfo.ProductName()
-		Icon = IconProvider.hv()
+		Icon = IconProvider.ProgramIcon()
 		listLoader = New ServiceListLoader()
 	End Sub
 #End Region
@@ -644,7 +644,7 @@ Public NotInheritable Class MainForm
 					desciptionSectorLbl.Text = section2SlcVw.SelectedItems(0).SubItems(8).Text
 					SetToolsEnabled(False)
 				End If
-				serviceSlcPctrbxl.Image = ImageLoader.gq(section2SlcVw.SelectedItems(0).SubItems(7).Text, ImageSourceKind.Service, String.Empty).ToBitmap()
+				serviceSlcPctrbxl.Image = ImageLoader.LoadIcon(section2SlcVw.SelectedItems(0).SubItems(7).Text, ImageSourceKind.Service, String.Empty).ToBitmap()
 				servicesSelectedItem()
 			Catch errExc As Exception
 

@@ -67,7 +67,7 @@ Public NotInheritable Class ServiceListLoader
 	End Function
 
 	Private Shared Sub AddRow(ByVal list As ListView, ByVal images As ImageList, ByVal tag As String, ByVal text As String, ByVal status As String, ByVal startText As String, ByVal pathText As String, ByVal logIn As String, ByVal fullPath As String, ByVal description As String)
-		images.Images.Add(ImageLoader.gq(fullPath, ImageSourceKind.Service, String.Empty))
+		images.Images.Add(ImageLoader.LoadIcon(fullPath, ImageSourceKind.Service, String.Empty))
 		Dim item As New ListViewItem(New String() {text, status, startText, pathText, status, startText, logIn, fullPath, description}, images.Images.Count - 1)
 		item.Tag = tag
 		list.Items.Add(item)

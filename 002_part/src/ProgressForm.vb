@@ -21,7 +21,7 @@ Public NotInheritable Class ProgressForm
         With Me
             .Text = TextLookup.mj(&H76B1700B)
         End With
-        Icon = IconProvider.hv()
+        Icon = IconProvider.ProgramIcon()
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs)

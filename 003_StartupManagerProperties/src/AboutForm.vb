@@ -14,7 +14,7 @@ Partial Public NotInheritable Class AboutForm
   Private Sub _InitializeForm()
     Me.Text = StringResolver.ResolveString(497123013)
 
-    Me.Icon = IconProvider.hv()
+    Me.Icon = IconProvider.ProgramIcon()
   End Sub
 #End Region
 

@@ -22,7 +22,7 @@ Public NotInheritable Class EntryRepository
   ''' <summary>
   ''' The place of a category's entries, enabled or disabled.
   ''' </summary>
-  Public Function fg(ByVal category As String, ByVal isChecked As Boolean) As String
+  Public Function PlaceOf(ByVal category As String, ByVal isChecked As Boolean) As String
     Dim place As String = EntryRepository._Places(Array.IndexOf(EntryRepository.Categories, category))
     If isChecked Then Return place
     Return place & "Disabled"
@@ -31,7 +31,7 @@ Public NotInheritable Class EntryRepository
   ''' <summary>
   ''' Writes the entry at the place.
   ''' </summary>
-  Public Sub fg(ByVal place As String, ByVal name As String, ByVal path As String)
+  Public Sub WriteEntry(ByVal place As String, ByVal name As String, ByVal path As String)
     Me._OpenPlace(place).SetValue(name, path)
   End Sub
 
@@ -39,8 +39,8 @@ Public NotInheritable Class EntryRepository
   ''' Removes the entry that a row of the main window shows: column 0 the name, column 3 the
   ''' category, the check box the state.
   ''' </summary>
-  Public Sub fg(ByVal row As ListViewItem)
-    Me._OpenPlace(Me.fg(row.SubItems(3).Text, row.Checked)).DeleteValue(row.SubItems(0).Text, False)
+  Public Sub RemoveEntry(ByVal row As ListViewItem)
+    Me._OpenPlace(Me.PlaceOf(row.SubItems(3).Text, row.Checked)).DeleteValue(row.SubItems(0).Text, False)
   End Sub
 
   ''' <summary>

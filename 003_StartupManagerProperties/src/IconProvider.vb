@@ -2,7 +2,7 @@
 ''' The program's icon: a blank placeholder (Blank.ico, embedded).
 ''' </summary>
 Public NotInheritable Class IconProvider
-  Public Shared Function hv() As Icon
+  Public Shared Function ProgramIcon() As Icon
     Return New Icon(GetType(IconProvider).Assembly.GetManifestResourceStream("Blank.ico"))
   End Function
 End Class

@@ -10,7 +10,7 @@ Public NotInheritable Class ImageLoader
   ''' <summary>
   ''' The icon held in the file itself (an .ico file), or Nothing where the file has none.
   ''' </summary>
-  Public Shared Function gq(ByVal path As String, ByVal index As Integer) As Image
+  Public Shared Function LoadImage(ByVal path As String, ByVal index As Integer) As Image
     If path.ToLower().EndsWith(".ico") AndAlso System.IO.File.Exists(path) Then
       Return New Icon(path).ToBitmap()
     End If
@@ -20,10 +20,10 @@ Public NotInheritable Class ImageLoader
   ''' <summary>
   ''' The icon associated with the file, or the blank program icon where the file doesn't exist.
   ''' </summary>
-  Public Shared Function gq(ByVal path As String, ByVal kind As ImageSourceKind, ByVal name As String) As Icon
+  Public Shared Function LoadIcon(ByVal path As String, ByVal kind As ImageSourceKind, ByVal name As String) As Icon
     If System.IO.File.Exists(path) Then
       Return Icon.ExtractAssociatedIcon(path)
     End If
-    Return IconProvider.hv()
+    Return IconProvider.ProgramIcon()
   End Function
 End Class

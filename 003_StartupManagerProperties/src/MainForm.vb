@@ -23,7 +23,7 @@ Partial Public NotInheritable Class MainForm
   Private Sub _InitializeForm()
     Me.Text = AssemblyInfo.ProductName()
 
-    Me.Icon = IconProvider.hv()
+    Me.Icon = IconProvider.ProgramIcon()
 
     Me._Repository = New EntryRepository()
   End Sub
@@ -88,22 +88,22 @@ Partial Public NotInheritable Class MainForm
       ' In edit mode the old row's checked state is kept and the row leaves the list before the
       ' entry is re-added. New entries start checked.
       If Me.Text = StringResolver.ResolveString(497112480) Then
-        oldRow = MainForm.MainWindow.ca.SelectedItems(0)
-        isChecked = MainForm.MainWindow.ca.SelectedItems(0).Checked
-        Me._Repository.fg(MainForm.MainWindow.ca.SelectedItems(0))
-        ListHelper.RemoveSelectedEntries(MainForm.MainWindow.ca)
+        oldRow = MainForm.MainWindow.EntryList.SelectedItems(0)
+        isChecked = MainForm.MainWindow.EntryList.SelectedItems(0).Checked
+        Me._Repository.RemoveEntry(MainForm.MainWindow.EntryList.SelectedItems(0))
+        ListHelper.RemoveSelectedEntries(MainForm.MainWindow.EntryList)
       Else
         isChecked = True
       End If
 
-      Me._Repository.fg(Me._Repository.fg(Me._ComboCategory.Text, isChecked), Me._TextName.Text, Me._TextPath.Text)
-      MainForm.MainWindow.eb()
+      Me._Repository.WriteEntry(Me._Repository.PlaceOf(Me._ComboCategory.Text, isChecked), Me._TextName.Text, Me._TextPath.Text)
+      MainForm.MainWindow.ListEntries()
       Application.DoEvents()
     Catch ex As Exception
       ' An edited entry that already left the list and its place is written back there.
       If oldRow IsNot Nothing AndAlso oldRow.ListView Is Nothing Then
-        Me._Repository.fg(oldRow.SubItems(2).Text, oldRow.Text, oldRow.SubItems(1).Text)
-        MainForm.MainWindow.eb()
+        Me._Repository.WriteEntry(oldRow.SubItems(2).Text, oldRow.Text, oldRow.SubItems(1).Text)
+        MainForm.MainWindow.ListEntries()
       End If
       MessageBox.Show(ex.Message, Program.MessageCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Try
@@ -117,31 +117,31 @@ Partial Public NotInheritable Class MainForm
 
     ' Reads columns 0, 1, 5 and 3 of the first selected row, so a selection must exist.
     If Me.Text = StringResolver.ResolveString(497112480) Then
-      Me._TextName.Text = MainForm.MainWindow.ca.SelectedItems(0).SubItems(0).Text
-      Me._TextPath.Text = MainForm.MainWindow.ca.SelectedItems(0).SubItems(1).Text
-      Me._IconPath = MainForm.MainWindow.ca.SelectedItems(0).SubItems(5).Text
+      Me._TextName.Text = MainForm.MainWindow.EntryList.SelectedItems(0).SubItems(0).Text
+      Me._TextPath.Text = MainForm.MainWindow.EntryList.SelectedItems(0).SubItems(1).Text
+      Me._IconPath = MainForm.MainWindow.EntryList.SelectedItems(0).SubItems(5).Text
       Application.DoEvents()
 
-      Me._PictureIcon.Image = ImageLoader.gq(Me._IconPath, 0)
+      Me._PictureIcon.Image = ImageLoader.LoadImage(Me._IconPath, 0)
       If Me._PictureIcon.Image Is Nothing Then
-        Me._PictureIcon.Image = ImageLoader.gq(Me._IconPath, ImageSourceKind.File, String.Empty).ToBitmap()
+        Me._PictureIcon.Image = ImageLoader.LoadIcon(Me._IconPath, ImageSourceKind.File, String.Empty).ToBitmap()
       End If
 
-      Me._ComboCategory.Text = MainForm.MainWindow.ca.SelectedItems(0).SubItems(3).Text
+      Me._ComboCategory.Text = MainForm.MainWindow.EntryList.SelectedItems(0).SubItems(3).Text
     Else
       Me._TextName.Text = StringResolver.ResolveString(497120565)
       Me._TextPath.Text = String.Empty
-      Me._PictureIcon.Image = ImageLoader.gq(String.Empty, ImageSourceKind.File, String.Empty).ToBitmap()
+      Me._PictureIcon.Image = ImageLoader.LoadIcon(String.Empty, ImageSourceKind.File, String.Empty).ToBitmap()
       Me._ComboCategory.Text = StringResolver.ResolveString(497114036)
     End If
   End Sub
 
   Private Sub _EventTextPathChanged(ByVal sender As Object, ByVal e As EventArgs)
     Try
-      Me._PictureIcon.Image = ImageLoader.gq(Me._TextPath.Text, 0)
+      Me._PictureIcon.Image = ImageLoader.LoadImage(Me._TextPath.Text, 0)
 
       If Me._PictureIcon.Image Is Nothing Then
-        Me._PictureIcon.Image = ImageLoader.gq(Me._TextPath.Text, ImageSourceKind.File, String.Empty).ToBitmap()
+        Me._PictureIcon.Image = ImageLoader.LoadIcon(Me._TextPath.Text, ImageSourceKind.File, String.Empty).ToBitmap()
       End If
     Catch ex As Exception
     End Try

@@ -6,7 +6,7 @@ Public NotInheritable Class MainWindow
   Inherits System.Windows.Forms.Form
 
 #Region " Fields "
-  Public ca As ListView
+  Public EntryList As ListView
   Private _Menu As MenuStrip
   Private _Repository As New EntryRepository()
   Private _Listing As Boolean
@@ -15,16 +15,16 @@ Public NotInheritable Class MainWindow
 
 #Region " Constructor "
   Public Sub New()
-    Me.ca = New ListView()
-    Me.ca.Dock = DockStyle.Fill
-    Me.ca.View = View.Details
-    Me.ca.CheckBoxes = True
-    Me.ca.FullRowSelect = True
-    Me.ca.MultiSelect = False
+    Me.EntryList = New ListView()
+    Me.EntryList.Dock = DockStyle.Fill
+    Me.EntryList.View = View.Details
+    Me.EntryList.CheckBoxes = True
+    Me.EntryList.FullRowSelect = True
+    Me.EntryList.MultiSelect = False
     For Each header As String In New String() {"Name", "Command", "Place", "Category", "State", "Icon file"}
-      Me.ca.Columns.Add(header, 120)
+      Me.EntryList.Columns.Add(header, 120)
     Next
-    AddHandler Me.ca.ItemCheck, New ItemCheckEventHandler(AddressOf Me._EventItemCheck)
+    AddHandler Me.EntryList.ItemCheck, New ItemCheckEventHandler(AddressOf Me._EventItemCheck)
 
     Me._Menu = New MenuStrip()
     Me._Menu.Items.Add("&Add", Nothing, New EventHandler(AddressOf Me._EventAdd))
@@ -34,12 +34,12 @@ Public NotInheritable Class MainWindow
     Me._Menu.Items.Add("A&bout", Nothing, New EventHandler(AddressOf Me._EventAbout))
 
     Me.ClientSize = New System.Drawing.Size(720, 360)
-    Me.Controls.Add(Me.ca)
+    Me.Controls.Add(Me.EntryList)
     Me.Controls.Add(Me._Menu)
     Me.MainMenuStrip = Me._Menu
     Me.StartPosition = FormStartPosition.CenterScreen
     Me.Text = AssemblyInfo.ProductName()
-    Me.Icon = IconProvider.hv()
+    Me.Icon = IconProvider.ProgramIcon()
     AddHandler Me.Load, New EventHandler(AddressOf Me._EventLoadForm)
     AddHandler Me.FormClosed, New FormClosedEventHandler(AddressOf Me._EventFormClosed)
 
@@ -52,20 +52,20 @@ Public NotInheritable Class MainWindow
   ''' Lists the entries again. The current user's and the machine's Run places are listed only when
   ''' the third and fourth options are on.
   ''' </summary>
-  Public Sub eb()
+  Public Sub ListEntries()
     Dim options As New OptionsForm()
     Me._Listing = True
-    Me.ca.Items.Clear()
+    Me.EntryList.Items.Clear()
     For Each category As String In EntryRepository.Categories
       If category = EntryRepository.Categories(0) AndAlso Not options.ReadThirdOption() Then Continue For
       If category = EntryRepository.Categories(1) AndAlso Not options.ReadFourthOption() Then Continue For
 
       For Each isChecked As Boolean In New Boolean() {True, False}
-        Dim place As String = Me._Repository.fg(category, isChecked)
+        Dim place As String = Me._Repository.PlaceOf(category, isChecked)
         For Each entry As KeyValuePair(Of String, String) In Me._Repository.Entries(place)
           ' The icon file is the command's first part, its quotes stripped ("" for an empty command).
           Dim iconFile As String = (entry.Value.Split(""""c).FirstOrDefault(Function(part) part.Trim() <> String.Empty) & String.Empty).Trim()
-          Dim row As ListViewItem = Me.ca.Items.Add(New ListViewItem(New String() {entry.Key, entry.Value, place, category, If(isChecked, "Enabled", "Disabled"), iconFile}))
+          Dim row As ListViewItem = Me.EntryList.Items.Add(New ListViewItem(New String() {entry.Key, entry.Value, place, category, If(isChecked, "Enabled", "Disabled"), iconFile}))
           row.Checked = isChecked
         Next
       Next
@@ -77,8 +77,8 @@ Public NotInheritable Class MainWindow
 
 #Region " Methods -- Private "
   Private Sub _EventLoadForm(ByVal sender As Object, ByVal e As EventArgs)
-    Me.eb()
-    For Each row As ListViewItem In Me.ca.Items
+    Me.ListEntries()
+    For Each row As ListViewItem In Me.EntryList.Items
       If row.Text = Program.StartupArgument Then
         row.Selected = True
         row.EnsureVisible()
@@ -98,12 +98,12 @@ Public NotInheritable Class MainWindow
   ''' </summary>
   Private Sub _EventItemCheck(ByVal sender As Object, ByVal e As ItemCheckEventArgs)
     If Me._Listing Then Return
-    Dim row As ListViewItem = Me.ca.Items(e.Index)
+    Dim row As ListViewItem = Me.EntryList.Items(e.Index)
     Dim isChecked As Boolean = (e.NewValue = CheckState.Checked)
-    Me._Repository.fg(row)
-    row.SubItems(2).Text = Me._Repository.fg(row.SubItems(3).Text, isChecked)
+    Me._Repository.RemoveEntry(row)
+    row.SubItems(2).Text = Me._Repository.PlaceOf(row.SubItems(3).Text, isChecked)
     row.SubItems(4).Text = If(isChecked, "Enabled", "Disabled")
-    Me._Repository.fg(row.SubItems(2).Text, row.Text, row.SubItems(1).Text)
+    Me._Repository.WriteEntry(row.SubItems(2).Text, row.Text, row.SubItems(1).Text)
   End Sub
 
   Private Sub _EventAdd(ByVal sender As Object, ByVal e As EventArgs)
@@ -111,23 +111,23 @@ Public NotInheritable Class MainWindow
   End Sub
 
   Private Sub _EventEdit(ByVal sender As Object, ByVal e As EventArgs)
-    If Me.ca.SelectedItems.Count = 0 Then Return
+    If Me.EntryList.SelectedItems.Count = 0 Then Return
     Dim entryForm As New MainForm()
     entryForm.Text = StringResolver.ResolveString(497112480)
     entryForm.ShowDialog(Me)
   End Sub
 
   Private Sub _EventDelete(ByVal sender As Object, ByVal e As EventArgs)
-    If Me.ca.SelectedItems.Count = 0 Then Return
-    Me._Repository.fg(Me.ca.SelectedItems(0))
-    ListHelper.RemoveSelectedEntries(Me.ca)
+    If Me.EntryList.SelectedItems.Count = 0 Then Return
+    Me._Repository.RemoveEntry(Me.EntryList.SelectedItems(0))
+    ListHelper.RemoveSelectedEntries(Me.EntryList)
   End Sub
 
   Private Sub _EventOptions(ByVal sender As Object, ByVal e As EventArgs)
     Using options As New OptionsForm()
       options.ShowDialog(Me)
     End Using
-    Me.eb()
+    Me.ListEntries()
   End Sub
 
   Private Sub _EventAbout(ByVal sender As Object, ByVal e As EventArgs)

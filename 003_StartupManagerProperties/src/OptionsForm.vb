@@ -24,7 +24,7 @@ Partial Public NotInheritable Class OptionsForm
   Private Sub _InitializeForm()
     Me.Text = AssemblyInfo.ProductName()
 
-    Me.Icon = IconProvider.hv()
+    Me.Icon = IconProvider.ProgramIcon()
   End Sub
 
   ''' <summary>
@@ -72,49 +72,49 @@ Partial Public NotInheritable Class OptionsForm
   Public Function ReadSecondOption() As Boolean
     OptionsForm._Registry_HKEY_CURRENT_USER = Registry.CurrentUser
 
-    Return RegistryStore.iw(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497121921))
+    Return RegistryStore.ReadOption(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497121921))
   End Function
 
   Public Sub WriteSecondOption(ByVal value As Boolean)
     OptionsForm._Registry_HKEY_CURRENT_USER = Registry.CurrentUser
 
-    RegistryStore.iw(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497121921), value)
+    RegistryStore.WriteOption(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497121921), value)
   End Sub
 
   Public Function ReadFourthOption() As Boolean
     OptionsForm._Registry_HKEY_CURRENT_USER = Registry.CurrentUser
 
-    Return RegistryStore.iw(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497121949))
+    Return RegistryStore.ReadOption(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497121949))
   End Function
 
   Public Sub WriteFourthOption(ByVal value As Boolean)
     OptionsForm._Registry_HKEY_CURRENT_USER = Registry.CurrentUser
 
-    RegistryStore.iw(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497121949), value)
+    RegistryStore.WriteOption(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497121949), value)
   End Sub
 
   Public Function ReadFirstOption() As Boolean
     OptionsForm._Registry_HKEY_CURRENT_USER = Registry.CurrentUser
 
-    Return RegistryStore.iw(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497122173))
+    Return RegistryStore.ReadOption(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497122173))
   End Function
 
   Public Sub WriteFirstOption(ByVal value As Boolean)
     OptionsForm._Registry_HKEY_CURRENT_USER = Registry.CurrentUser
 
-    RegistryStore.iw(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497122173), value)
+    RegistryStore.WriteOption(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497122173), value)
   End Sub
 
   Public Function ReadThirdOption() As Boolean
     OptionsForm._Registry_HKEY_CURRENT_USER = Registry.CurrentUser
 
-    Return RegistryStore.iw(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497122138))
+    Return RegistryStore.ReadOption(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497122138))
   End Function
 
   Public Sub WriteThirdOption(ByVal value As Boolean)
     OptionsForm._Registry_HKEY_CURRENT_USER = Registry.CurrentUser
 
-    RegistryStore.iw(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497122138), value)
+    RegistryStore.WriteOption(StringResolver.ResolveString(497122047), StringResolver.ResolveString(497122138), value)
   End Sub
 
 #End Region
@@ -129,13 +129,13 @@ Partial Public NotInheritable Class OptionsForm
     ''' <summary>
     ''' Reads an option under HKEY_CURRENT_USER\key; a value never written reads False.
     ''' </summary>
-    Public Shared Function iw(ByVal key As String, ByVal name As String) As Boolean
+    Public Shared Function ReadOption(ByVal key As String, ByVal name As String) As Boolean
       Dim optionsKey As RegistryKey = OptionsForm._Registry_HKEY_CURRENT_USER.OpenSubKey(key)
       If optionsKey Is Nothing Then Return False
       Return CBool(optionsKey.GetValue(name, False))
     End Function
 
-    Public Shared Sub iw(ByVal key As String, ByVal name As String, ByVal value As Boolean)
+    Public Shared Sub WriteOption(ByVal key As String, ByVal name As String, ByVal value As Boolean)
       OptionsForm._Registry_HKEY_CURRENT_USER.CreateSubKey(key).SetValue(name, value)
     End Sub
   End Class

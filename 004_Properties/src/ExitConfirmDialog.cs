@@ -36,6 +36,6 @@ public sealed class ExitConfirmDialog : Form
         MinimizeBox = false;
         StartPosition = FormStartPosition.CenterParent;
         Text = AssemblyInfo.ProductName();
-        Icon = IconProvider.hv();
+        Icon = IconProvider.ProgramIcon();
     }
 }

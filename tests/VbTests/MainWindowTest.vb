@@ -33,7 +33,7 @@ Public Class MainWindowTest
     Dim commands As ToolStripItemCollection = Field(Of MenuStrip)(window, "_Menu").Items
 
     WithWindows(Sub() commands(0).PerformClick(), Sub(shown) Enter(shown, "TestEntry", "/bin/true"))
-    Dim row As ListViewItem = window.ca.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = "TestEntry")
+    Dim row As ListViewItem = window.EntryList.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = "TestEntry")
     Assert.True(row.Checked)
     Assert.Equal("/bin/true", Value(RunKey, "TestEntry"))
 
@@ -42,7 +42,7 @@ Public Class MainWindowTest
     argument.SetValue(Nothing, "TestEntry")
     Dim second As New MainWindow()
     second.Show()
-    Assert.Equal("TestEntry", second.ca.SelectedItems(0).Text)
+    Assert.Equal("TestEntry", second.EntryList.SelectedItems(0).Text)
     second.Hide()
     argument.SetValue(Nothing, String.Empty)
     StartupManager.Properties.MainForm.MainWindow = window
@@ -51,7 +51,7 @@ Public Class MainWindowTest
     WithWindows(Sub() commands(1).PerformClick(), Sub(shown) Enter(shown, "TestEntry2", "/bin/false"))
     Assert.Null(Value(RunKey, "TestEntry"))
     Assert.Equal("/bin/false", Value(RunKey, "TestEntry2"))
-    row = window.ca.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = "TestEntry2")
+    row = window.EntryList.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = "TestEntry2")
     Assert.True(row.Checked)
 
     ' An edit that can't be written (a name too long for the registry) shows why and keeps the entry.
@@ -61,7 +61,7 @@ Public Class MainWindowTest
                                                                              End Sub)
     Assert.Contains("255", Message(refused(1)))
     Assert.Equal("/bin/false", Value(RunKey, "TestEntry2"))
-    row = window.ca.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = "TestEntry2")
+    row = window.EntryList.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = "TestEntry2")
 
     row.Checked = False
     Assert.Null(Value(RunKey, "TestEntry2"))
@@ -72,7 +72,7 @@ Public Class MainWindowTest
 
     row.Selected = True
     commands(2).PerformClick()
-    Assert.DoesNotContain(row, window.ca.Items.Cast(Of ListViewItem)())
+    Assert.DoesNotContain(row, window.EntryList.Items.Cast(Of ListViewItem)())
     Assert.Null(Value(RunKey, "TestEntry2"))
 
     Assert.IsType(Of OptionsForm)(Answering(Sub() commands(3).PerformClick()).Single())

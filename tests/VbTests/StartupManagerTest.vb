@@ -38,7 +38,7 @@ Public Class StartupManagerTest
     ' Typing the path of an .ico file shows that icon in place of the blank one.
     Dim iconPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "entry-test.ico")
     Using file As IO.Stream = IO.File.Create(iconPath)
-      IconProvider.hv().Save(file)
+      IconProvider.ProgramIcon().Save(file)
     End Using
     Dim picture As PictureBox = Field(Of PictureBox)(entry, "_PictureIcon")
     Dim blank As Image = picture.Image
