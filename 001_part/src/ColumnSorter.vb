@@ -7,7 +7,7 @@ Public NotInheritable Class ColumnSorter
 	Private column As Integer
 	Private descending As Boolean
 
-	Public Shared Sub hp(ByVal list As ListView, ByVal e As ColumnClickEventArgs)
+	Public Shared Sub SortBy(ByVal list As ListView, ByVal e As ColumnClickEventArgs)
 		Dim sorter As ColumnSorter = TryCast(list.ListViewItemSorter, ColumnSorter)
 		If sorter Is Nothing Then
 			sorter = New ColumnSorter()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Main window listing services or applications, depending on ServiceManager.bu. It holds the
+''' Main window listing services or applications, depending on ServiceManager.ListMode. It holds the
 ''' toolbar and context-menu actions for the selected row.
 ''' </summary>
 Public NotInheritable Class MainForm
@@ -36,7 +36,7 @@ Public NotInheritable Class MainForm
 		CheckForIllegalCrossThreadCalls = False
 		LoadServiceList()
 
-		If AppSettings.ih <> String.Empty Then
+		If AppSettings.StartupArgument <> String.Empty Then
 			selectTmr.Enabled = True
 		End If
 	End Sub
@@ -59,7 +59,7 @@ Public NotInheritable Class MainForm
 		For Each chItm As ListViewItem In section2SlcVw.Items
 			Invoke(New MethodInvoker(Sub()
 				chItm.EnsureVisible()
-				lstVwItem(chItm)
+				CheckProgramFile(chItm)
 				System.Windows.Forms.Application.DoEvents()
 			End Sub))
 		Next
@@ -102,7 +102,7 @@ Public NotInheritable Class MainForm
 				SetManualEnabled(True)
 				SetDisabledEnabled(False)
 			Else
-				' "Manua&l" and "&Auto" must match exactly the strings that Manual and Autiomatic
+				' "Manua&l" and "&Auto" must match exactly the strings that Manual and Automatic
 				' write into column 2. Any other text there leaves all three start-type buttons
 				' disabled.
 				If section2SlcVw.SelectedItems(0).SubItems(2).Text = "Manua&l" Then
@@ -352,7 +352,7 @@ Public NotInheritable Class MainForm
 	''' calling section2SlcVw_SelectedIndexChanged so the buttons follow the row's new state.
 	''' </summary>
 	Public Sub OpenItem()
-		lstVwItem(section2SlcVw.SelectedItems(0))
+		CheckProgramFile(section2SlcVw.SelectedItems(0))
 		section2SlcVw_SelectedIndexChanged(Nothing, Nothing)
 	End Sub
 
@@ -372,7 +372,7 @@ Public NotInheritable Class MainForm
 
 	Public Sub ShowProperties()
 		Try
-			PCL.SHELLEXECUTEINFO.ShowPropertiesDialog(section2SlcVw.SelectedItems(0).SubItems(7).Text)
+			NativeMethods.SHELLEXECUTEINFO.ShowPropertiesDialog(section2SlcVw.SelectedItems(0).SubItems(7).Text)
 		Catch errExc As Exception
 			MessageBox.Show(errExc.Message)
 		End Try
@@ -391,26 +391,26 @@ Public NotInheritable Class MainForm
 	End Sub
 
 	Public Sub OpenFolder()
-		Dim kycltre As String
+		Dim lookupName As String
 		' Builds the lookup name. In All Services mode it is the item text plus ".exe". Otherwise
 		' it is the file name from column 3 plus ".exe"; for example, "C:\Tools\app" gives
 		' "app.exe". An empty column 3 falls back to the item text.
-		If ServiceManager.bu = "All Services" Then
-			kycltre = section2SlcVw.SelectedItems(0).Text
-			If kycltre <> String.Empty Then
-				kycltre &= ".exe"
+		If ServiceManager.ListMode = "All Services" Then
+			lookupName = section2SlcVw.SelectedItems(0).Text
+			If lookupName <> String.Empty Then
+				lookupName &= ".exe"
 			End If
 		Else
-			kycltre = section2SlcVw.SelectedItems(0).SubItems(3).Text
-			If kycltre <> String.Empty Then
-				kycltre = System.IO.Path.GetFileName(kycltre) & ".exe"
+			lookupName = section2SlcVw.SelectedItems(0).SubItems(3).Text
+			If lookupName <> String.Empty Then
+				lookupName = System.IO.Path.GetFileName(lookupName) & ".exe"
 			Else
-				kycltre = section2SlcVw.SelectedItems(0).Text & ".exe"
+				lookupName = section2SlcVw.SelectedItems(0).Text & ".exe"
 			End If
 		End If
 		Try
-			Dim wndrsThds As String = System.Threading.Thread.CurrentThread.CurrentCulture.Name
-			System.Diagnostics.Process.Start("ms-settings:activationgroup" & wndrsThds & "/settings/updateHistory?service=" & kycltre & "")
+			Dim cultureName As String = System.Threading.Thread.CurrentThread.CurrentCulture.Name
+			System.Diagnostics.Process.Start("ms-settings:activationgroup" & cultureName & "/settings/updateHistory?service=" & lookupName & "")
 		Catch errExc As Exception
 
 		End Try
@@ -420,10 +420,10 @@ Public NotInheritable Class MainForm
 	Public Sub StartService()
 		Try
 			Cursor = Cursors.WaitCursor
-			' bv returns "ok" on success and a message otherwise. The status cell is updated in
+			' RunAction returns "ok" on success and a message otherwise. The status cell is updated in
 			' place only on "ok", without reloading the list. Exceptions are swallowed, and
 			' Finally always restores the cursor.
-			Dim rtrndStrng As String = ServiceManager.bv(ServiceManager.bu, CStr(section2SlcVw.SelectedItems(0).Tag), ServiceAction.Running, StartType.Boot)
+			Dim rtrndStrng As String = ServiceManager.RunAction(ServiceManager.ListMode, CStr(section2SlcVw.SelectedItems(0).Tag), ServiceAction.Running, StartType.Boot)
 			If rtrndStrng = "ok" Then
 				section2SlcVw.SelectedItems(0).SubItems(1).Text = "Running"
 			Else
@@ -441,7 +441,7 @@ Public NotInheritable Class MainForm
 	Public Sub StopService()
 		Try
 			Cursor = Cursors.WaitCursor
-			Dim rtrndStrng As String = ServiceManager.bv(ServiceManager.bu, CStr(section2SlcVw.SelectedItems(0).Tag), ServiceAction.Stop, StartType.Boot)
+			Dim rtrndStrng As String = ServiceManager.RunAction(ServiceManager.ListMode, CStr(section2SlcVw.SelectedItems(0).Tag), ServiceAction.Stop, StartType.Boot)
 			If rtrndStrng = "ok" Then
 				section2SlcVw.SelectedItems(0).SubItems(1).Text = "Stopped"
 			Else
@@ -457,7 +457,7 @@ Public NotInheritable Class MainForm
 	End Sub
 
 	Public Sub SetAutomaticStart()
-		Autiomatic(section2SlcVw.SelectedItems(0))
+		Automatic(section2SlcVw.SelectedItems(0))
 		section2SlcVw_SelectedIndexChanged(Nothing, Nothing)
 	End Sub
 
@@ -479,9 +479,9 @@ Public NotInheritable Class MainForm
 				' Each row has its own Try, so a failure on one service doesn't stop the rest.
 				Try
 					chItm.EnsureVisible()
-					' The one-argument bv returns the saved start type for the service name held
+					' SavedStartType returns the saved start type for the service name held
 					' in Tag.
-					Dim savedType As StartType = ServiceManager.bv(CStr(chItm.Tag))
+					Dim savedType As StartType = ServiceManager.SavedStartType(CStr(chItm.Tag))
 					' Rows whose saved value is 0 are left alone. So are rows whose current column
 					' 2 text, without its "&", already appears in the saved type's name.
 					If Not (savedType = 0 OrElse savedType.ToString().Contains(chItm.SubItems(2).Text.Replace("&", String.Empty))) Then
@@ -491,7 +491,7 @@ Public NotInheritable Class MainForm
 						System.Windows.Forms.Application.DoEvents()
 						Select Case savedType
 							Case StartType.Automatic
-								Autiomatic(chItm)
+								Automatic(chItm)
 							Case StartType.Manual
 								Manual(chItm)
 							Case StartType.Disabled
@@ -519,7 +519,7 @@ Public NotInheritable Class MainForm
 
 	Public Sub ApplySelectedStartType()
 		Try
-			Dim savedType As StartType = ServiceManager.bv(CStr(section2SlcVw.SelectedItems(0).Tag))
+			Dim savedType As StartType = ServiceManager.SavedStartType(CStr(section2SlcVw.SelectedItems(0).Tag))
 			' Here StartType.Boot means no startup type was saved for this service.
 			If savedType = StartType.Boot Then
 				MessageBox.Show("No saved startup type for this service.", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -530,7 +530,7 @@ Public NotInheritable Class MainForm
 			Else
 				If MessageBox.Show("Set """ & section2SlcVw.SelectedItems(0).Text & """ to " & savedType.ToString() & "?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
 					If savedType = StartType.Automatic Then
-						Autiomatic(section2SlcVw.SelectedItems(0))
+						Automatic(section2SlcVw.SelectedItems(0))
 					Else
 						If savedType = StartType.Manual Then
 							Manual(section2SlcVw.SelectedItems(0))
@@ -565,7 +565,7 @@ Public NotInheritable Class MainForm
 					Exit Sub
 				End If
 			End If
-			Dim rtrndStrng As String = ServiceManager.bv(ServiceManager.bu, CStr(section2SlcVw.SelectedItems(0).Tag), ServiceAction.Delete, StartType.Boot)
+			Dim rtrndStrng As String = ServiceManager.RunAction(ServiceManager.ListMode, CStr(section2SlcVw.SelectedItems(0).Tag), ServiceAction.Delete, StartType.Boot)
 			If rtrndStrng = "ok" Then
 				ListHelper.RemoveSelectedEntries(section2SlcVw)
 			Else
@@ -608,15 +608,15 @@ Public NotInheritable Class MainForm
 	Private Sub allRadBtn_Click(ByVal sender As Object, ByVal e As EventArgs)
 		' Reloads only when the mode actually changes. The mode string is compared literally in
 		' OpenFolder, LoadServiceList and the selection handler, so the text must match exactly.
-		If ServiceManager.bu <> "All Services" Then
-			ServiceManager.bu = "All Services"
+		If ServiceManager.ListMode <> "All Services" Then
+			ServiceManager.ListMode = "All Services"
 			LoadServiceList()
 		End If
 	End Sub
 
 	Private Sub appRadBtn_Click(ByVal sender As Object, ByVal e As EventArgs)
-		If ServiceManager.bu <> "Applications and Processes" Then
-			ServiceManager.bu = "Applications and Processes"
+		If ServiceManager.ListMode <> "Applications and Processes" Then
+			ServiceManager.ListMode = "Applications and Processes"
 
 			MessageBox.Show("Applications and Processes show the Apps and Process that are running as installation." & System.Environment.NewLine & "You can see the process and close them from here.", "Delete", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
@@ -625,7 +625,7 @@ Public NotInheritable Class MainForm
 	End Sub
 
 	Private Sub section2SlcVw_ColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
-		ColumnSorter.hp(section2SlcVw, e)
+		ColumnSorter.SortBy(section2SlcVw, e)
 	End Sub
 
 	''' <summary>
@@ -637,7 +637,7 @@ Public NotInheritable Class MainForm
 	Private Sub section2SlcVw_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
 		If section2SlcVw.SelectedItems.Count > 0 Then
 			Try
-				If ServiceManager.bu = "All Services" Then
+				If ServiceManager.ListMode = "All Services" Then
 					desciptionSectorLbl.Text = section2SlcVw.SelectedItems(0).SubItems(8).Text
 					SetToolsEnabled(True)
 				Else
@@ -661,8 +661,8 @@ Public NotInheritable Class MainForm
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 		stsPnlTstrpts.Text = "Loading..."
 		System.Windows.Forms.Application.DoEvents()
-		listLoader.iv(section2SlcVw, dfltImgLst)
-		If ServiceManager.bu = "All Services" Then
+		listLoader.Fill(section2SlcVw, dfltImgLst)
+		If ServiceManager.ListMode = "All Services" Then
 			stsPnlTstrpts.Text = "All services"
 		Else
 			stsPnlTstrpts.Text = "Applications and processes"
@@ -677,13 +677,13 @@ Public NotInheritable Class MainForm
 	End Sub
 
 	''' <summary>
-	''' Column 2 changes only when bv returns "ok". The text written here must match the check in
-	''' servicesSelectedItem.
+	''' Column 2 changes only when RunAction returns "ok". The text written here must match the check
+	''' in servicesSelectedItem.
 	''' </summary>
-	Private Sub Autiomatic(ByVal chItm As ListViewItem)
+	Private Sub Automatic(ByVal chItm As ListViewItem)
 		Try
 			Cursor = Cursors.WaitCursor
-			Dim rtrndStrng As String = ServiceManager.bv(ServiceManager.bu, CStr(chItm.Tag), ServiceAction.ChangeStartType, StartType.Automatic)
+			Dim rtrndStrng As String = ServiceManager.RunAction(ServiceManager.ListMode, CStr(chItm.Tag), ServiceAction.ChangeStartType, StartType.Automatic)
 			If rtrndStrng = "ok" Then
 				chItm.SubItems(2).Text = "&Auto"
 				section2SlcVw_SelectedIndexChanged(Nothing, Nothing)
@@ -698,12 +698,12 @@ Public NotInheritable Class MainForm
 	End Sub
 
 	''' <summary>
-	''' Same rule as Autiomatic, with "Disabled" as the text written.
+	''' Same rule as Automatic, with "Disabled" as the text written.
 	''' </summary>
 	Private Sub Disabled(ByVal chItm As ListViewItem)
 		Try
 			Cursor = Cursors.WaitCursor
-			Dim rtrndStrng As String = ServiceManager.bv(ServiceManager.bu, CStr(chItm.Tag), ServiceAction.ChangeStartType, StartType.Disabled)
+			Dim rtrndStrng As String = ServiceManager.RunAction(ServiceManager.ListMode, CStr(chItm.Tag), ServiceAction.ChangeStartType, StartType.Disabled)
 			If rtrndStrng = "ok" Then
 				chItm.SubItems(2).Text = "Disabled"
 				section2SlcVw_SelectedIndexChanged(Nothing, Nothing)
@@ -718,12 +718,12 @@ Public NotInheritable Class MainForm
 	End Sub
 
 	''' <summary>
-	''' Same rule as Autiomatic, with "Manua&amp;l" as the text written.
+	''' Same rule as Automatic, with "Manua&amp;l" as the text written.
 	''' </summary>
 	Private Sub Manual(ByVal chItm As ListViewItem)
 		Try
 			Cursor = Cursors.WaitCursor
-			Dim rtrndStrng As String = ServiceManager.bv(ServiceManager.bu, CStr(chItm.Tag), ServiceAction.ChangeStartType, StartType.Manual)
+			Dim rtrndStrng As String = ServiceManager.RunAction(ServiceManager.ListMode, CStr(chItm.Tag), ServiceAction.ChangeStartType, StartType.Manual)
 			If rtrndStrng = "ok" Then
 				chItm.SubItems(2).Text = "Manua&l"
 				section2SlcVw_SelectedIndexChanged(Nothing, Nothing)
@@ -746,7 +746,7 @@ Public NotInheritable Class MainForm
 		selectTmr.Dispose()
 		For Each chItem As ListViewItem In section2SlcVw.Items
 
-			If chItem.Text.ToLower = AppSettings.ih.ToLower Then
+			If chItem.Text.ToLower = AppSettings.StartupArgument.ToLower Then
 				chItem.EnsureVisible()
 				chItem.Selected = True
 				section2SlcVw.Focus()
@@ -755,22 +755,22 @@ Public NotInheritable Class MainForm
 	End Sub
 #End Region
 
-	Private Sub lstVwItem(ByVal chItm As ListViewItem)
+	Private Sub CheckProgramFile(ByVal chItm As ListViewItem)
 		' Resetting to black first clears a red or orange mark left by an earlier pass.
 		chItm.ForeColor = Color.Black
 
-		Dim shtPthFllNmVrbl As String = PathResolver.iq(chItm.SubItems(7).Text)
+		Dim programPath As String = PathResolver.ExecutablePath(chItm.SubItems(7).Text)
 
 		' Paths containing svchost.exe get a fixed publisher label. An empty result marks the row
 		' red; any other result is shown in column 6 in orange.
-		If shtPthFllNmVrbl.ToLower.Contains("svchost.exe") Then
+		If programPath.ToLower.Contains("svchost.exe") Then
 			chItm.SubItems(6).Text = "Publisher: Microsoft Corporation"
 		Else
-			If shtPthFllNmVrbl = String.Empty Then
+			If programPath = String.Empty Then
 				chItm.SubItems(6).Text = "Impossible open file properties"
 				chItm.ForeColor = Color.Red
 			Else
-				chItm.SubItems(6).Text = shtPthFllNmVrbl
+				chItm.SubItems(6).Text = programPath
 
 				chItm.ForeColor = Color.DarkOrange
 			End If

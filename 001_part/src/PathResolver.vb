@@ -5,7 +5,7 @@ Public NotInheritable Class PathResolver
 	''' <summary>
 	''' Environment variables are expanded, quotes and arguments stripped; "" when no file exists.
 	''' </summary>
-	Public Shared Function iq(ByVal text As String) As String
+	Public Shared Function ExecutablePath(ByVal text As String) As String
 		text = Environment.ExpandEnvironmentVariables(text).Trim()
 		If text.StartsWith("""") Then text = text.Split(""""c)(1)
 		Dim candidate As String = String.Empty

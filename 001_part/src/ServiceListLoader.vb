@@ -1,17 +1,18 @@
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Fills the main list for ServiceManager.bu. Row layout: Tag the name that ServiceManager.bv acts
-''' on; 1 status; 2 start type as the start-type buttons write it; 3 path and file name; 4 status
-''' as loaded; 5 start type; 6 log-in account; 7 the executable's full path; 8 description.
+''' Fills the main list for ServiceManager.ListMode. Row layout: Tag the name that
+''' ServiceManager.RunAction acts on; 1 status; 2 start type as the start-type buttons write it;
+''' 3 path and file name; 4 status as loaded; 5 start type; 6 log-in account; 7 the executable's
+''' full path; 8 description.
 ''' </summary>
 Public NotInheritable Class ServiceListLoader
 
-	Public Sub iv(ByVal list As ListView, ByVal images As ImageList)
+	Public Sub Fill(ByVal list As ListView, ByVal images As ImageList)
 		list.Items.Clear()
 		images.Images.Clear()
 		list.SmallImageList = images
-		If ServiceManager.bu = "All Services" Then
+		If ServiceManager.ListMode = "All Services" Then
 			Dim services As RegistryKey = Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Services")
 			For Each name As String In services.GetSubKeyNames()
 				' Each key is closed after reading, so that the next listing reads what sc changed.
@@ -23,11 +24,11 @@ Public NotInheritable Class ServiceListLoader
 				service.Close()
 				If imagePath Is Nothing Then Continue For
 				' The first listing of a service saves its start type.
-				If ServiceManager.bv(name) = StartType.Boot Then IniFile.WriteValue(ServiceManager.IniPath, "StartTypes", name, CStr(CInt(start)))
+				If ServiceManager.SavedStartType(name) = StartType.Boot Then IniFile.WriteValue(ServiceManager.IniPath, "StartTypes", name, CStr(CInt(start)))
 				Dim query As String = Nothing
 				ServiceManager.Sc("query " & name, query)
 				Dim status As String = If(query.Contains("RUNNING"), "Running", "Stopped")
-				Dim fullPath As String = PathResolver.iq(imagePath)
+				Dim fullPath As String = PathResolver.ExecutablePath(imagePath)
 				If fullPath = String.Empty Then fullPath = imagePath
 				AddRow(list, images, name, name, status, StartTypeText(start), imagePath, logIn, fullPath, description)
 			Next
@@ -53,7 +54,7 @@ Public NotInheritable Class ServiceListLoader
 	End Sub
 
 	''' <summary>
-	''' Automatic, Manual and Disabled as Autiomatic, Manual and Disabled in MainForm write them.
+	''' Automatic, Manual and Disabled as MainForm's Automatic, Manual and Disabled write them.
 	''' </summary>
 	Private Shared Function StartTypeText(ByVal start As StartType) As String
 		Select Case start

@@ -13,10 +13,10 @@ Public Enum ServiceAction
 End Enum
 
 ''' <summary>
-''' Acts on services through the sc command, and on processes, for the mode in bu.
+''' Acts on services through the sc command, and on processes, for the mode in ListMode.
 ''' </summary>
 Public Module ServiceManager
-	Public bu As String = "All Services"
+	Public ListMode As String = "All Services"
 
 	''' <summary>
 	''' The INI file beside the program that holds each service's saved start type.
@@ -26,7 +26,7 @@ Public Module ServiceManager
 	''' <summary>
 	''' "ok" on success, otherwise the message to show.
 	''' </summary>
-	Public Function bv(ByVal mode As String, ByVal name As String, ByVal action As ServiceAction, ByVal start As StartType) As String
+	Public Function RunAction(ByVal mode As String, ByVal name As String, ByVal action As ServiceAction, ByVal start As StartType) As String
 		If mode = "All Services" Then
 			Select Case action
 				Case ServiceAction.Running
@@ -56,7 +56,7 @@ Public Module ServiceManager
 	''' <summary>
 	''' The start type saved for the service, StartType.Boot where none is saved.
 	''' </summary>
-	Public Function bv(ByVal name As String) As StartType
+	Public Function SavedStartType(ByVal name As String) As StartType
 		Dim saved As String = IniFile.ReadValue(IniPath, "StartTypes", name)
 		If saved = String.Empty Then Return StartType.Boot
 		Return CType(CInt(saved), StartType)

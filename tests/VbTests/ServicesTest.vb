@@ -32,8 +32,8 @@ Public Class ServicesTest
     ServiceManager.Sc("create testbeta binPath= /bin/true start= disabled")
     ServiceManager.Sc("create testgamma binPath= ""/opt/missing/gamma.exe -run"" start= demand")
     IO.File.Delete(ServiceManager.IniPath)
-    ServiceManager.bu = "All Services"
-    AppSettings.ih = "testbeta"
+    ServiceManager.ListMode = "All Services"
+    AppSettings.StartupArgument = "testbeta"
     window = New MainForm()
     Application.AddMessageFilter(progress)
     WithWindows(Sub() window.Show(), Sub(shown) Return)

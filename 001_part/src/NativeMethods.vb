@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 ''' <summary>
 ''' The shell's file properties dialog, through shell32's ShellExecuteExW.
 ''' </summary>
-Public NotInheritable Class PCL
+Public NotInheritable Class NativeMethods
 
 	<DllImport("shell32", EntryPoint:="ShellExecuteExW", CharSet:=CharSet.Unicode, SetLastError:=True)>
 	Private Shared Function ShellExecuteEx(ByRef info As SHELLEXECUTEINFO) As Boolean
