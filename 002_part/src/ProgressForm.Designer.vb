@@ -24,10 +24,10 @@ Partial Class ProgressForm
         '
         Me.lblStatus.AutoSize = True
         Me.lblStatus.Location = New System.Drawing.Point(103, 28)
-        Me.lblStatus.Name = TextLookup.mj(&H76B15114)
+        Me.lblStatus.Name = TextLookup.GetText(&H76B15114)
         Me.lblStatus.Size = New System.Drawing.Size(210, 13)
         Me.lblStatus.TabIndex = 0
-        Me.lblStatus.Text = TextLookup.mj(&H76B17020)
+        Me.lblStatus.Text = TextLookup.GetText(&H76B17020)
         '
         'MainForm
         '
@@ -37,10 +37,10 @@ Partial Class ProgressForm
         Me.Controls.Add(Me.lblStatus)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = TextLookup.mj(&H76B17073)
+        Me.Name = TextLookup.GetText(&H76B17073)
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = TextLookup.mj(&H76B17073)
-        AddHandler Me.Load, AddressOf Me.MainForm_Load
+        Me.Text = TextLookup.GetText(&H76B17073)
+        AddHandler Me.Load, AddressOf Me.ProgressForm_Load
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -19,12 +19,12 @@ Public NotInheritable Class ProgressForm
 
     Private Sub ApplyFormSettings()
         With Me
-            .Text = TextLookup.mj(&H76B1700B)
+            .Text = TextLookup.GetText(&H76B1700B)
         End With
         Icon = IconProvider.ProgramIcon()
     End Sub
 
-    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ProgressForm_Load(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
 

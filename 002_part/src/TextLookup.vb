@@ -2,7 +2,7 @@
 ''' Placeholder lookup for the form's hidden strings: "#" and the id in hex.
 ''' </summary>
 Public NotInheritable Class TextLookup
-    Public Shared Function mj(ByVal id As Integer) As String
+    Public Shared Function GetText(ByVal id As Integer) As String
         Return "#" & Hex(id)
     End Function
 End Class
