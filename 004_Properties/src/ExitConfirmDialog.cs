@@ -10,11 +10,11 @@ public enum DialogChoice
 
 /// <summary>
 /// Shown at load when the licence check fails: it says the copy isn't registered and offers Exit
-/// and Continue. cf is Exit when Exit is chosen, else None.
+/// and Continue. Choice is Exit when Exit is chosen, else None.
 /// </summary>
 public sealed class ExitConfirmDialog : Form
 {
-    public DialogChoice cf = DialogChoice.None;
+    public DialogChoice Choice = DialogChoice.None;
 
     public ExitConfirmDialog()
     {
@@ -24,7 +24,7 @@ public sealed class ExitConfirmDialog : Form
         Button exit = new Button();
         exit.SetBounds(186, 60, 75, 23);
         exit.Text = "Exit";
-        exit.Click += delegate { cf = DialogChoice.Exit; Close(); };
+        exit.Click += delegate { Choice = DialogChoice.Exit; Close(); };
         Button proceed = new Button();
         proceed.SetBounds(267, 60, 75, 23);
         proceed.Text = "Continue";

@@ -6,20 +6,20 @@ using StartupManager.Properties;
 /// </summary>
 static class ImageResources
 {
-    public static Icon db() { return IconProvider.ProgramIcon(); }
-    public static Icon dc() { return IconProvider.ProgramIcon(); }
-    public static Icon dh() { return IconProvider.ProgramIcon(); }
-    public static Icon df() { return IconProvider.ProgramIcon(); }
-    public static Icon dg() { return IconProvider.ProgramIcon(); }
-    public static Icon de() { return IconProvider.ProgramIcon(); }
-    public static Icon ff() { return IconProvider.ProgramIcon(); }
-    public static Icon cw() { return IconProvider.ProgramIcon(); }
-    public static Icon cx() { return IconProvider.ProgramIcon(); }
-    public static Icon cu() { return IconProvider.ProgramIcon(); }
-    public static Icon ct() { return IconProvider.ProgramIcon(); }
-    public static Icon cv() { return IconProvider.ProgramIcon(); }
-    public static Icon da() { return IconProvider.ProgramIcon(); }
-    public static Icon cy() { return IconProvider.ProgramIcon(); }
-    public static Icon cz() { return IconProvider.ProgramIcon(); }
-    public static Icon cs() { return IconProvider.ProgramIcon(); }
+    public static Icon ProgramIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon ExitIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon CleanerIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon DefragIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon HomepageIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon DownloadpageIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon AboutIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon SystemToolsIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon MonitoringIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon BoostsIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon TuneupsIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon UninstallerIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon ServicesIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon GlobalInfoIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon UserInfoIcon() { return IconProvider.ProgramIcon(); }
+    public static Icon TricksIcon() { return IconProvider.ProgramIcon(); }
 }

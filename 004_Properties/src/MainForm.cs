@@ -24,7 +24,7 @@ public sealed partial class MainForm : System.Windows.Forms.Form
 
         Text = AssemblyInfo.ProductName();
         
-        Icon = ImageResources.db();
+        Icon = ImageResources.ProgramIcon();
         
         panel.Controls.Add(new WelcomePanel());
         panel.Controls[0].Dock = DockStyle.Fill;
@@ -38,7 +38,7 @@ public sealed partial class MainForm : System.Windows.Forms.Form
         {
             ExitConfirmDialog dlg = new ExitConfirmDialog();
             dlg.ShowDialog(this);
-            choice = dlg.cf;
+            choice = dlg.Choice;
         }
 
         if(choice == DialogChoice.Exit)
@@ -49,13 +49,13 @@ public sealed partial class MainForm : System.Windows.Forms.Form
     }
 
 
-    private bool testver(int vr, int rt)
+    private bool testver(int major, int minor)
     {
-        if (vr > AssemblyInfo.FileMajorVersion())
+        if (major > AssemblyInfo.FileMajorVersion())
             return true;
 
-        if (vr == AssemblyInfo.FileMajorVersion())
-            if (rt > AssemblyInfo.FileMinorVersion())
+        if (major == AssemblyInfo.FileMajorVersion())
+            if (minor > AssemblyInfo.FileMinorVersion())
                 return true;
 
         return false;
@@ -63,12 +63,12 @@ public sealed partial class MainForm : System.Windows.Forms.Form
    
     private void AddMenuImages()
     {
-        exitToolStripMenuItem.Image = ImageResources.dc().ToBitmap();
-        cleanUpLiteStripMenuItem.Image = ImageResources.dh().ToBitmap();
-        defragToolStripMenuItem.Image = ImageResources.df().ToBitmap();
-        homepageToolStripMenuItem.Image = ImageResources.dg().ToBitmap();
-        downloadpageToolStripMenuItem.Image = ImageResources.de().ToBitmap();
-        aboutToolStripMenuItem.Image = ImageResources.ff().ToBitmap();
+        exitToolStripMenuItem.Image = ImageResources.ExitIcon().ToBitmap();
+        cleanUpLiteStripMenuItem.Image = ImageResources.CleanerIcon().ToBitmap();
+        defragToolStripMenuItem.Image = ImageResources.DefragIcon().ToBitmap();
+        homepageToolStripMenuItem.Image = ImageResources.HomepageIcon().ToBitmap();
+        downloadpageToolStripMenuItem.Image = ImageResources.DownloadpageIcon().ToBitmap();
+        aboutToolStripMenuItem.Image = ImageResources.AboutIcon().ToBitmap();
     }
 
     #region ToolbarStuff
@@ -76,15 +76,15 @@ public sealed partial class MainForm : System.Windows.Forms.Form
     private void SetupToolBox()
     {
         ImageList il = new ImageList();
-        il.Images.Add(ImageResources.cw().ToBitmap());
-        il.Images.Add(ImageResources.cx().ToBitmap());
-        il.Images.Add(ImageResources.cu().ToBitmap());
-        il.Images.Add(ImageResources.ct().ToBitmap());
-        il.Images.Add(ImageResources.cv().ToBitmap());
-        il.Images.Add(ImageResources.da().ToBitmap());
-        il.Images.Add(ImageResources.cy().ToBitmap());
-        il.Images.Add(ImageResources.cz().ToBitmap());
-        il.Images.Add(ImageResources.cs().ToBitmap());
+        il.Images.Add(ImageResources.SystemToolsIcon().ToBitmap());
+        il.Images.Add(ImageResources.MonitoringIcon().ToBitmap());
+        il.Images.Add(ImageResources.BoostsIcon().ToBitmap());
+        il.Images.Add(ImageResources.TuneupsIcon().ToBitmap());
+        il.Images.Add(ImageResources.UninstallerIcon().ToBitmap());
+        il.Images.Add(ImageResources.ServicesIcon().ToBitmap());
+        il.Images.Add(ImageResources.GlobalInfoIcon().ToBitmap());
+        il.Images.Add(ImageResources.UserInfoIcon().ToBitmap());
+        il.Images.Add(ImageResources.TricksIcon().ToBitmap());
 
 
         toolbx.ImageList = il;
@@ -195,7 +195,7 @@ public sealed partial class MainForm : System.Windows.Forms.Form
     private void aboutVTUS(object sender, EventArgs e)
     {
         AboutForm f = new AboutForm();
-        DialogResult dr = f.ShowDialog(this);
+        f.ShowDialog(this);
         f.Dispose();
 
 
@@ -210,7 +210,7 @@ public sealed partial class MainForm : System.Windows.Forms.Form
     private void OpenOptions(object sender, EventArgs e)
     {
         OptionsForm od = new OptionsForm();
-        DialogResult dr = od.ShowDialog(this);
+        od.ShowDialog(this);
         od.Dispose();
     }
    #endregion

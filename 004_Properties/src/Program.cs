@@ -25,7 +25,7 @@ static class Program
         catch (Exception ex)
         {
 
-            DialogResult dr = MessageBox.Show(ex.ToString(), "Vista TuneUp Suite", MessageBoxButtons.OK, MessageBoxIcon.Hand);
+            MessageBox.Show(ex.ToString(), "Vista TuneUp Suite", MessageBoxButtons.OK, MessageBoxIcon.Hand);
         }
     }
 }

@@ -66,7 +66,7 @@ public class SuiteTest
     {
         List<Form> opened;
         MainForm suite = Start("Exit", out opened);
-        Assert.Equal(DialogChoice.Exit, opened.OfType<ExitConfirmDialog>().Single().cf);
+        Assert.Equal(DialogChoice.Exit, opened.OfType<ExitConfirmDialog>().Single().Choice);
         Assert.False(suite.Visible);
     }
 
