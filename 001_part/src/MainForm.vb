@@ -482,9 +482,9 @@ Public NotInheritable Class MainForm
 					' SavedStartType returns the saved start type for the service name held
 					' in Tag.
 					Dim savedType As StartType = ServiceManager.SavedStartType(CStr(chItm.Tag))
-					' Rows whose saved value is 0 are left alone. So are rows whose current column
+					' Rows with no saved start type are left alone. So are rows whose current column
 					' 2 text, without its "&", already appears in the saved type's name.
-					If Not (savedType = 0 OrElse savedType.ToString().Contains(chItm.SubItems(2).Text.Replace("&", String.Empty))) Then
+					If Not (savedType = StartType.Boot OrElse savedType.ToString().Contains(chItm.SubItems(2).Text.Replace("&", String.Empty))) Then
 						' Red marks the row being changed, and DoEvents repaints it before the
 						' blocking call.
 						chItm.BackColor = Color.Red
@@ -667,7 +667,7 @@ Public NotInheritable Class MainForm
 		Else
 			stsPnlTstrpts.Text = "Applications and processes"
 		End If
-		srvcsNumberTstrpts.Text = "Items: " & CStr(section2SlcVw.Items.Count)
+		srvcsNumberTstrpts.Text = "Items: " & section2SlcVw.Items.Count
 		prgrsWndw.Close()
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 		' Needs at least one loaded row; on an empty list Items(0) throws

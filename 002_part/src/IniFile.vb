@@ -32,13 +32,13 @@ Public NotInheritable Class IniFile
     Public Shared Sub DeleteSection(ByVal iniPath As String, ByVal section As String)
         Dim key As String = Nothing
         Dim value As String = Nothing
-        Dim result As Integer = WritePrivateProfileString(section, key, value, iniPath)
+        WritePrivateProfileString(section, key, value, iniPath)
     End Sub
 
     Public Shared Sub DeleteKey(ByVal iniPath As String, ByVal section As String, ByVal key As String)
         Dim value As String = Nothing
         ' A Nothing value removes only this key.
-        Dim result As Integer = WritePrivateProfileString(section, key, value, iniPath)
+        WritePrivateProfileString(section, key, value, iniPath)
     End Sub
 
 #End Region
@@ -84,7 +84,7 @@ Public NotInheritable Class IniFile
 
     Public Shared Sub WriteValue(ByVal iniPath As String, ByVal section As String, _
            ByVal key As String, ByVal value As String)
-        Dim result As Integer = WritePrivateProfileString(section, key, value, iniPath)
+        WritePrivateProfileString(section, key, value, iniPath)
     End Sub
 
 #End Region

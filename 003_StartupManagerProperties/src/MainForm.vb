@@ -52,10 +52,10 @@ Partial Public NotInheritable Class MainForm
       Try
         Me._OpenFileDialog.FileName = path
       Catch ex As Exception
-        Me._OpenFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString()
+        Me._OpenFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
       End Try
     Else
-      Me._OpenFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString()
+      Me._OpenFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
     End If
 
     If Me._OpenFileDialog.ShowDialog() = DialogResult.OK Then
