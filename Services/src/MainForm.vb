@@ -484,7 +484,7 @@ Public NotInheritable Class MainForm
 					Dim savedType As StartType = ServiceManager.SavedStartType(CStr(chItm.Tag))
 					' Rows with no saved start type are left alone. So are rows whose current column
 					' 2 text, without its "&", already appears in the saved type's name.
-					If Not (savedType = StartType.Boot OrElse savedType.ToString().Contains(chItm.SubItems(2).Text.Replace("&", String.Empty))) Then
+					If Not (savedType = StartType.Boot OrElse HasStartType(chItm, savedType)) Then
 						' Red marks the row being changed, and DoEvents repaints it before the
 						' blocking call.
 						chItm.BackColor = Color.Red
@@ -498,7 +498,7 @@ Public NotInheritable Class MainForm
 								Disabled(chItm)
 						End Select
 						' A change that failed leaves column 2 as it was.
-						allRestored = allRestored AndAlso savedType.ToString().Contains(chItm.SubItems(2).Text.Replace("&", String.Empty))
+						allRestored = allRestored AndAlso HasStartType(chItm, savedType)
 						chItm.BackColor = Color.White
 						System.Windows.Forms.Application.DoEvents()
 					End If
@@ -525,7 +525,7 @@ Public NotInheritable Class MainForm
 				MessageBox.Show("No saved startup type for this service.", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Information)
 				Exit Sub
 			End If
-			If savedType.ToString().Contains(section2SlcVw.SelectedItems(0).SubItems(2).Text.Replace("&", String.Empty)) Then
+			If HasStartType(section2SlcVw.SelectedItems(0), savedType) Then
 				MessageBox.Show(section2SlcVw.SelectedItems(0).Text & " already has the saved startup type.", "Restore", MessageBoxButtons.OK, MessageBoxIcon.Information)
 			Else
 				If MessageBox.Show("Set """ & section2SlcVw.SelectedItems(0).Text & """ to " & savedType.ToString() & "?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
@@ -675,6 +675,13 @@ Public NotInheritable Class MainForm
 		section2SlcVw.Items(0).Selected = True
 		section2SlcVw.Focus()
 	End Sub
+
+	''' <summary>
+	''' Whether the row's column 2 text, without its "&amp;", already appears in the start type's name.
+	''' </summary>
+	Private Shared Function HasStartType(ByVal chItm As ListViewItem, ByVal start As StartType) As Boolean
+		Return start.ToString().Contains(chItm.SubItems(2).Text.Replace("&", String.Empty))
+	End Function
 
 	''' <summary>
 	''' Column 2 changes only when RunAction returns "ok". The text written here must match the check
